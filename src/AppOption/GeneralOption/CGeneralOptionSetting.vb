@@ -1,0 +1,5 @@
+Namespace AppOption.GeneralOption
+Public Class CGeneralOptionSetting
+
+End Class
+End Namespace
