@@ -6,7 +6,6 @@ Imports DRADEVIO.bt.psda.Core.DataContainer.BeanSerializer
 Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.utility
 Imports DRADEVIO.bt.psda.Core.DeviceManager.MainModule
 
-Imports DRADEVIO.bt.psda.Core.DeviceManager.My
 
 Namespace AppInit
 Public Class AppContextInitializer

@@ -22,6 +22,30 @@ Public Class FWriteCommunitySetting
 
 #Region "Button Events"
 
+    Private Sub FWriteCommunitySetting_Load(ByVal sender As Object, ByVal e As EventArgs)
+        Utility.UIUtility.CCommonUI.InitFormCommonUi(Me, ToolTip1)
+        setLabelResource(lblCommunitName_Acs)
+    End Sub
+
+    ''' <summary>
+    '''  Closes with OK only for a non-empty name of ASCII letters, digits and symbols.
+    ''' </summary>
+    Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs)
+        Dim message As String = Nothing
+        If txtWriteCommunityName.Text.Length = 0 Then
+            message = My.Resources.COMMON_INPUTERROR_REQUIRED
+        ElseIf Not isMatchPattern(txtWriteCommunityName.Text) Then
+            message = My.Resources.COMMON_INPUTERROR_NOTASCII
+        End If
+        If message IsNot Nothing Then
+            Me.DialogResult = DialogResult.None
+            txtWriteCommunityName.Focus()
+            MessageBox.Show(message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+        Me.DialogResult = DialogResult.OK
+    End Sub
+
     ''' <summary>
     '''  Close the dialog, when click cancel button.
     ''' </summary>

@@ -1219,7 +1219,7 @@ Public Class LauncherView
             End If
         Next
 
-        Dim hooks As List(Of IIsTargetDeviceHook) = MainModule.MyApp.GetIsTargetDevice(action)
+        Dim hooks As List(Of IIsTargetDeviceHook) = MainModule.MyApp.IsTargetDeviceHookList(action)
         For Each hook As IIsTargetDeviceHook In hooks
             If Not hook.IsTarget(deviceList) Then
                 Return False

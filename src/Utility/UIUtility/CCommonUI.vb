@@ -214,7 +214,7 @@ Namespace Utility.UIUtility
 		''' <param name="addColon">コロン付加の対象</param>
 		''' <param name="addRequire">必須マーク付加の対象</param>
 		''' <remarks></remarks>
-		Public Shared Sub InitLabel(ByVal addColon() As Control, ByVal addRequire() As Control)
+		Public Shared Sub InitLabel(ByVal addColon() As Control, Optional ByVal addRequire() As Control = Nothing)
 			' Both steps are idempotent, so calling again adds no second colon or star.
 			initLabelColon(addColon)
 

@@ -13,6 +13,7 @@ Namespace UI.DeviceRegist.Export
 		Property SelectedDeviceKeyList() As StringCollection
 		Property Filename() As String
 		Property Password() As String
+		Property ImportedDeviceList() As List(Of Bean)
 		Function Validate() As Boolean
 		Sub Reflesh()
 	End Interface

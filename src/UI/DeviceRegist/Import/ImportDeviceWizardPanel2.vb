@@ -149,15 +149,15 @@ Namespace UI.DeviceRegist.Import
             End Set
         End Property
 
-        Private Property IWizardPanel_RegisteredDeviceList As List(Of Bean) Implements IWizardPanel.RegisteredDeviceList
+        Private Property IWizardPanel_RegisteredDeviceList As List(Of Bean)
 
-        Private Property IWizardPanel_SelectedDeviceKeyList As System.Collections.Specialized.StringCollection Implements IWizardPanel.SelectedDeviceKeyList
+        Private Property IWizardPanel_SelectedDeviceKeyList As System.Collections.Specialized.StringCollection
 
-        Private Property IWizardPanel_Filename As String Implements IWizardPanel.Filename
+        Private Property IWizardPanel_Filename As String
 
-        Private Property IWizardPanel_Password As String Implements IWizardPanel.Password
+        Private Property IWizardPanel_Password As String
 
-        Private Function IWizardPanel_Validate() As Boolean Implements IWizardPanel.Validate
+        Private Function IWizardPanel_Validate() As Boolean
             Return Me.Validate()
         End Function
 
@@ -219,7 +219,7 @@ Namespace UI.DeviceRegist.Import
         Private Sub OnlineCheckBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles OnlineCheckBackgroundWorker.DoWork
             Dim SNMPMANAGER As New CGetMibValueForImport()
 
-            Dim device As CSNMPDevice = Nothing
+            Dim device As DRADEVIO.bt.psa.v3.Library.Sdk2Snmp.Setting.CSNMPDevice = Nothing
             ' Any exception ends the whole check silently. The remaining rows keep the waiting
             ' status, and RunWorkerCompleted still runs.
             Try
