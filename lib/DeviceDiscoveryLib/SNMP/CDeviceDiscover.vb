@@ -70,7 +70,7 @@ Namespace SNMP
                 Dim probes As Task() = m_SettingList.Select(Function(s) Task.Run(Sub() probe(s, listenEnd))).ToArray()
                 Do Until m_Cancel OrElse DateTime.Now >= deadline
                     If DateTime.Now >= nextStatus Then
-                        RaiseEvent OnStatusUpdate(Me, New StatusUpdateEventArgs(String.Format("{0} found, {1} s", count, Math.Max(0, CInt(Math.Ceiling((deadline - DateTime.Now).TotalSeconds))))))
+                        RaiseEvent OnStatusUpdate(Me, New StatusUpdateEventArgs(String.Format("{0} found, {1} s left", count, Math.Max(0, CInt(Math.Ceiling((deadline - DateTime.Now).TotalSeconds))))))
                         nextStatus = DateTime.Now.AddSeconds(1)
                     End If
                     Dim device As CSnmpDevice = Nothing
