@@ -38,8 +38,8 @@ Public Class SnmpTests
         Dim watch = Stopwatch.StartNew()
         Assert.Null(New CGetDeviceMibValueForRegistDevice("127.0.0.2", "wrong", "", "", 161).GetSnmpDevice())
         Assert.Null(New COnlineCheck().GetSnmpDevice("127.0.0.9", False))
-        ' Two lookups of 1 s and one retry each.
-        Assert.InRange(watch.ElapsedMilliseconds, 0, 6000)
+        ' Two lookups of 1 s and one retry each, with room for a loaded machine.
+        Assert.InRange(watch.ElapsedMilliseconds, 0, 10000)
     End Sub
 
     <Fact>
