@@ -5,6 +5,7 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.AppUtility
 Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader.proxyclass
 
 ''' <summary>The program's own stores: the device list manager, the lock table and job ids.</summary>
+<Collection("App")>
 Public Class AppUtilityTests
     Implements IDisposable
 

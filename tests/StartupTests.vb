@@ -1,0 +1,169 @@
+Imports System.Collections.ObjectModel
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
+Imports DRADEVIO.bt.psda.Core.DeviceManager
+Imports DRADEVIO.bt.psda.Core.DeviceManager.AppOption.AutoProtect
+Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.AppOptionUI.AutoProtect
+Imports Res = DRADEVIO.bt.psda.Core.DeviceManager.My.Resources.Resources
+
+''' <summary>Tests that set MainModule.MyApp or process-wide state run alone, after the others.</summary>
+<CollectionDefinition("App", DisableParallelization:=True)>
+Public Class AppCollection
+End Class
+
+''' <summary>
+''' The program's start-up chain, its command line and the first-launch password lock. Each test
+''' starts the program (InitMyApplication) with LocalApplicationData redirected to a fresh temp
+''' folder through XDG_DATA_HOME, which Mono reads on every GetFolderPath call.
+''' </summary>
+<Collection("App")>
+Public Class StartupTests
+    Implements IDisposable
+
+    Private Const PROTECT_KEY As String = "SOFTWARE\DRADEVIO\PSDAV4\Core\protect"
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "StartupTests_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_OldDataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+    Private ReadOnly m_OldApp As CMyApp = MainModule.MyApp
+    Private ReadOnly m_AutoFiles As New List(Of String)
+
+    Public Sub New()
+        Directory.CreateDirectory(m_Folder)
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
+        MainModule.MyApp = New CMyApp()
+        ' Started only when the document folder is redirected, so the real user store is never touched.
+        Dim started As Boolean = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) = m_Folder AndAlso MainModule.MyApp.InitMyApplication()
+        If Not started Then Dispose()
+        Assert.True(started)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_OldDataHome)
+        MainModule.MyApp = m_OldApp
+        Directory.Delete(m_Folder, True)
+        For Each file As String In m_AutoFiles
+            System.IO.File.Delete(file)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub FirstStartCreatesTheStoresAndTheNextStartReadsThemBack()
+        Dim core As String = MainModule.MyApp.AppContext.GetValueAsString("CoreDocumentFolder")
+        For Each name As String In {"AppContextData.bin", "PluginInfoList.bin", "AccessInfoListData.bin", "DeviceListData.bin", "Group.xml"}
+            Assert.True(System.IO.File.Exists(core & "\" & name), name)
+        Next
+        Assert.True(MainModule.MyApp.IsFirstLaunch)
+        Assert.Empty(MainModule.MyApp.DeviceList)
+        MainModule.MyApp.AppContext.SetValue("SnmpSearchTimeout", 25)
+        MainModule.MyApp.SaveAppContext(MainModule.MyApp.AppContext)
+        Dim device As Bean = MainModule.MyApp.GetNewDevice()
+        device.SetValue("HostAddress", "127.0.0.5")
+        MainModule.MyApp.DeviceList = New List(Of Bean) From {device}
+
+        MainModule.MyApp = New CMyApp()
+        Assert.True(MainModule.MyApp.InitMyApplication())
+        Assert.False(MainModule.MyApp.IsFirstLaunch)
+        Assert.Equal(25, MainModule.MyApp.AppContext.GetValueAsInteger("SnmpSearchTimeout"))
+        Assert.Equal("127.0.0.5", MainModule.MyApp.DeviceList.Single().GetValueAsString("HostAddress"))
+    End Sub
+
+    ''' <summary>Calls a private command-line parser of CMyApp as the program does.</summary>
+    Private Shared Sub Parse(ByVal parser As String, ByVal ParamArray args() As String)
+        GetType(CMyApp).GetMethod(parser, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(MainModule.MyApp, {New ReadOnlyCollection(Of String)(args)})
+    End Sub
+
+    Private Function AutoFile(ByVal pluginid As String) As String
+        Dim name As String = "StartupTests_" & Guid.NewGuid().ToString("N") & ".xml"
+        Dim file As String = Path.Combine(Application.StartupPath, name)
+        System.IO.File.WriteAllText(file, "<autoexec pluginid=""" & pluginid & """ extensionid=""e"" actionid=""a""><TargetDeviceList><Key>k1</Key><Key>k2</Key></TargetDeviceList></autoexec>")
+        m_AutoFiles.Add(file)
+        Return name
+    End Function
+
+    <Fact>
+    Public Sub CommandLineSetsWindowStyleHomePluginAndAutoExecFiles()
+        Dim app As CMyApp = MainModule.MyApp
+        Parse("updateStartupFlag", "-ws", "Maximized")
+        Assert.Equal(CMyApp.StartupWindowStyleEnum.Maximized, app.StartupWindowStyle)
+        Assert.Equal("Maximized", app.AppContext.GetValueAsString("FormWindowState"))
+        Assert.True(app.IsResident)
+        Parse("updateStartupFlag", "-ws", "Tray")
+        Assert.Equal(CMyApp.StartupWindowStyleEnum.Tray, app.StartupWindowStyle)
+        Assert.Equal("Tray", app.AppContext.GetValueAsString("FormWindowState"))
+        ' An unknown word is consumed after -ws: the style falls back to Normal, the stored state stays.
+        Parse("updateStartupFlag", "-ws", "Sideways", "Minimized")
+        Assert.Equal(CMyApp.StartupWindowStyleEnum.Normal, app.StartupWindowStyle)
+        Assert.Equal("Tray", app.AppContext.GetValueAsString("FormWindowState"))
+
+        Parse("updateStartupPluginID", "-ws", "Normal", "-p", "first", "-p", "second")
+        Assert.Equal("first", app.StartupPluginID)
+
+        ' A file that cannot be loaded leaves Nothing in its place; the launcher stops at it.
+        Parse("updateStartupFlag", "-auto", AutoFile("one"), "-auto", "missing.xml", "-auto", AutoFile("two"))
+        Assert.Equal(3, app.AutoExecSettingList.Count)
+        Assert.Equal("one", app.AutoExecSettingList(0).pluginid)
+        Assert.Equal({"k1", "k2"}, app.AutoExecSettingList(0).TargetDeviceList.Key)
+        Assert.Null(app.AutoExecSettingList(1))
+        Assert.Equal("two", app.AutoExecSettingList(2).pluginid)
+    End Sub
+
+    ''' <summary>
+    ''' Fills the real first-launch form, clicks OK and returns the text of the message box it
+    ''' showed (Nothing if none). A form timer, run by MessageBox's modal loop, reads the text of
+    ''' Mono's MessageBoxForm (drawn, not in a child control: its field msgbox_text) and closes it.
+    ''' </summary>
+    Private Shared Function ClickOK(ByVal password As String, ByVal retype As String, ByRef result As DialogResult) As String
+        Dim message As String = Nothing
+        Using form As New FInitialSetting(), timer As New Timer With {.Interval = 100}
+            form.Show()
+            form.UseProtect = True
+            form.txtPassword.Text = password
+            form.txtPasswordRetype.Text = retype
+            AddHandler timer.Tick,
+                Sub()
+                    For Each open As Form In Application.OpenForms
+                        If open.GetType().Name = "MessageBoxForm" Then
+                            message = CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open))
+                            open.Close()
+                            Exit For
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            form.btnOK.PerformClick()
+            timer.Stop()
+            result = form.DialogResult
+        End Using
+        Return message
+    End Function
+
+    <Fact>
+    Public Sub InitialSettingRefusesBadPasswordsAndSavesAGoodOne()
+        Dim saved As RegistryKey = Registry.CurrentUser.OpenSubKey(PROTECT_KEY)
+        Dim values As Dictionary(Of String, Object) = If(saved Is Nothing, Nothing, saved.GetValueNames().ToDictionary(Function(n) n, Function(n) saved.GetValue(n)))
+        Try
+            Dim result As DialogResult
+            Assert.Equal(Res.COMMON_INPUTERROR_PASSWORD_LETTER4, ClickOK("abc", "abc", result))
+            Assert.Equal(Res.COMMON_INPUTERROR_NOTASCII, ClickOK("pässwort", "pässwort", result))
+            Assert.Equal(Res.COMMON_INPUTERROR_PASSWORD_NOTSAME, ClickOK("abcd", "abce", result))
+            Assert.Equal(DialogResult.None, result)
+            Assert.Null(ClickOK("abcd", "abcd", result))
+            Assert.Equal(DialogResult.OK, result)
+
+            Dim setting As New CProtectSetting()
+            Assert.True(setting.UseProtect)
+            Assert.True(setting.checkPassword("abcd"))
+            Assert.False(setting.checkPassword("abce"))
+        Finally
+            Registry.CurrentUser.DeleteSubKeyTree(PROTECT_KEY, False)
+            If values IsNot Nothing Then
+                Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(PROTECT_KEY)
+                    For Each pair In values
+                        key.SetValue(pair.Key, pair.Value)
+                    Next
+                End Using
+            End If
+        End Try
+    End Sub
+End Class
