@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The BER encoding SNMP messages use: tag, length, content.
 ''' </summary>
-Friend Module CBer
+Public Module CBer
 
     ''' <summary>
     ''' One TLV whose content is the given parts joined.

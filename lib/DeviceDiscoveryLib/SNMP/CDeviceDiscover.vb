@@ -161,22 +161,12 @@ Namespace SNMP
             Dim empty As Byte() = {4, 0}
             If setting.DiscoveryUserName = "" Then
                 Dim oid As Byte() = {6, 8, &H2B, 6, 1, 2, 1, 1, 2, 0}
-                Return ber(&H30, int0, ber(4, Text.Encoding.UTF8.GetBytes(setting.CommunityName)),
-                           ber(&HA0, reqId, int0, int0, ber(&H30, ber(&H30, oid, {5, 0}))))
+                Return CBer.Tlv(&H30, int0, CBer.Tlv(4, Text.Encoding.UTF8.GetBytes(setting.CommunityName)),
+                           CBer.Tlv(&HA0, reqId, int0, int0, CBer.Tlv(&H30, CBer.Tlv(&H30, oid, {5, 0}))))
             End If
-            Dim header As Byte() = ber(&H30, reqId, {2, 3, 0, &HFF, &HE3}, {4, 1, 4}, {2, 1, 3})
-            Dim usm As Byte() = ber(4, ber(&H30, empty, int0, int0, empty, empty, empty))
-            Return ber(&H30, {2, 1, 3}, header, usm, ber(&H30, empty, empty, ber(&HA0, reqId, int0, int0, ber(&H30))))
-        End Function
-
-        ''' <summary>One BER element: tag, length, and the parts joined.</summary>
-        Private Shared Function ber(tag As Byte, ParamArray parts As Byte()()) As Byte()
-            Dim body As Byte() = parts.SelectMany(Function(p) p).ToArray()
-            Dim length As Byte() = {CByte(body.Length)}
-            If body.Length >= 128 Then
-                length = {&H82, CByte(body.Length >> 8), CByte(body.Length And 255)}
-            End If
-            Return {tag}.Concat(length).Concat(body).ToArray()
+            Dim header As Byte() = CBer.Tlv(&H30, reqId, {2, 3, 0, &HFF, &HE3}, {4, 1, 4}, {2, 1, 3})
+            Dim usm As Byte() = CBer.Tlv(4, CBer.Tlv(&H30, empty, int0, int0, empty, empty, empty))
+            Return CBer.Tlv(&H30, {2, 1, 3}, header, usm, CBer.Tlv(&H30, empty, empty, CBer.Tlv(&HA0, reqId, int0, int0, CBer.Tlv(&H30))))
         End Function
 
     End Class
