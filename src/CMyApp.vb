@@ -1,4 +1,4 @@
-Imports System.Collections.ObjectModel
+﻿Imports System.Collections.ObjectModel
 Imports DRADEVIO.bt.psda.Core.DeviceManager.AppInit
 Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
 Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader.proxyclass
@@ -422,7 +422,9 @@ Public Class CMyApp
     End Property
 
     Friend Function GetNewDevice() As Bean
-        Return m_DeviceListManager.CreateNewDeviceBean()
+        Dim device As Bean = m_DeviceListManager.CreateNewDeviceBean()
+        device.SetValue("GroupName", DefaultGroupName)
+        Return device
     End Function
 
     Friend Function GetNewDeviceSeed() As Bean
