@@ -8,40 +8,18 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.AppOption.AutoProtect
 Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.AppOptionUI.AutoProtect
 Imports Res = DRADEVIO.bt.psda.Core.DeviceManager.My.Resources.Resources
 
-''' <summary>Tests that set MainModule.MyApp or process-wide state run alone, after the others.</summary>
-<CollectionDefinition("App", DisableParallelization:=True)>
-Public Class AppCollection
-End Class
-
 ''' <summary>
-''' The program's start-up chain, its command line and the first-launch password lock. Each test
-''' starts the program (InitMyApplication) with LocalApplicationData redirected to a fresh temp
-''' folder through XDG_DATA_HOME, which Mono reads on every GetFolderPath call.
+''' The program's start-up chain, its command line and the first-launch password lock.
 ''' </summary>
 <Collection("App")>
 Public Class StartupTests
-    Implements IDisposable
+    Inherits ProgramTest
 
     Private Const PROTECT_KEY As String = "SOFTWARE\DRADEVIO\PSDAV4\Core\protect"
-    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "StartupTests_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly m_OldDataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
-    Private ReadOnly m_OldApp As CMyApp = MainModule.MyApp
     Private ReadOnly m_AutoFiles As New List(Of String)
 
-    Public Sub New()
-        Directory.CreateDirectory(m_Folder)
-        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
-        MainModule.MyApp = New CMyApp()
-        ' Started only when the document folder is redirected, so the real user store is never touched.
-        Dim started As Boolean = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) = m_Folder AndAlso MainModule.MyApp.InitMyApplication()
-        If Not started Then Dispose()
-        Assert.True(started)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_OldDataHome)
-        MainModule.MyApp = m_OldApp
-        Directory.Delete(m_Folder, True)
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         For Each file As String In m_AutoFiles
             System.IO.File.Delete(file)
         Next

@@ -1,0 +1,127 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports DRADEVIO.bt.psda.Core.DeviceManager
+
+''' <summary>Tests that set MainModule.MyApp or process-wide state run alone, after the others.</summary>
+<CollectionDefinition("App", DisableParallelization:=True)>
+Public Class AppCollection
+End Class
+
+''' <summary>
+''' Starts the program (InitMyApplication) with LocalApplicationData redirected to a fresh temp
+''' folder through XDG_DATA_HOME, which Mono reads on every GetFolderPath call.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "ProgramTest_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly m_OldDataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
+    Private ReadOnly m_OldApp As CMyApp = MainModule.MyApp
+
+    Protected Sub New()
+        Directory.CreateDirectory(m_Folder)
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
+        MainModule.MyApp = New CMyApp()
+        ' Started only when the document folder is redirected, so the real user store is never touched.
+        Dim started As Boolean = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) = m_Folder AndAlso MainModule.MyApp.InitMyApplication()
+        If Not started Then Dispose()
+        Assert.True(started)
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            open.Dispose()
+        Next
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_OldDataHome)
+        MainModule.MyApp = m_OldApp
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    Protected Shared Function GetField(Of T)(ByVal target As Object, ByVal name As String) As T
+        Return DirectCast(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), T)
+    End Function
+End Class
+
+''' <summary>
+''' Answers the program's dialogs as they come to the top, one step per dialog in the order given;
+''' message boxes are answered with Answer and their text kept. A step runs posted, so one that
+''' opens a further modal dialog leaves the timer free to answer that; a step waits for its
+''' ready check, and for the top form to change after the step before. A dialog left waiting
+''' for a minute is cancelled and named in Messages, so a broken job fails instead of hanging.
+''' </summary>
+Friend Class FormDriver
+    Implements IDisposable
+
+    Private ReadOnly m_Timer As New Timer With {.Interval = 100}
+    Private ReadOnly m_Steps As New List(Of Tuple(Of Type, Func(Of Form, Boolean), Action(Of Form)))
+    Private m_Fired As Form
+    Private m_Deadline As Date = Date.Now.AddMinutes(1)
+    Public ReadOnly Messages As New List(Of String)
+    Public Answer As DialogResult = DialogResult.Yes
+
+    Public Sub New()
+        AddHandler m_Timer.Tick, AddressOf Tick
+        m_Timer.Start()
+    End Sub
+
+    Public Function [Then](Of T As Form)(ByVal action As Action(Of T), Optional ByVal ready As Func(Of T, Boolean) = Nothing) As FormDriver
+        m_Steps.Add(Tuple.Create(Of Type, Func(Of Form, Boolean), Action(Of Form))(GetType(T),
+            Function(f) ready Is Nothing OrElse ready(DirectCast(f, T)), Sub(f) action(DirectCast(f, T))))
+        Return Me
+    End Function
+
+    ''' <summary>Puts a step before all the others.</summary>
+    Public Sub First(Of T As Form)(ByVal action As Action(Of T))
+        [Then](action)
+        m_Steps.Insert(0, m_Steps.Last())
+        m_Steps.RemoveAt(m_Steps.Count - 1)
+    End Sub
+
+    Public ReadOnly Property Done As Boolean
+        Get
+            Return m_Steps.Count = 0
+        End Get
+    End Property
+
+    Public ReadOnly Property Pending As String
+        Get
+            Return String.Join(", ", m_Steps.Select(Function(s) s.Item1.Name))
+        End Get
+    End Property
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible)
+        If top Is Nothing Then Return
+        If Date.Now > m_Deadline AndAlso top.Modal Then
+            Messages.Add("stuck: " & top.GetType().Name)
+            top.DialogResult = DialogResult.Cancel
+            m_Deadline = Date.Now.AddMinutes(1)
+            Return
+        End If
+        If top.GetType().Name = "MessageBoxForm" Then
+            m_Deadline = Date.Now.AddMinutes(1)
+            Messages.Add(CStr(top.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(top)))
+            top.DialogResult = Answer
+            m_Fired = Nothing
+            Return
+        End If
+        If top IsNot m_Fired Then m_Fired = Nothing
+        If m_Fired Is Nothing AndAlso m_Steps.Count > 0 AndAlso m_Steps(0).Item1 Is top.GetType() AndAlso m_Steps(0).Item2(top) Then
+            m_Fired = top
+            m_Deadline = Date.Now.AddMinutes(1)
+            Dim action As Action(Of Form) = m_Steps(0).Item3
+            m_Steps.RemoveAt(0)
+            top.BeginInvoke(Sub()
+                                Try
+                                    action(top)
+                                Catch ex As Exception
+                                    Messages.Add(top.GetType().Name & ": " & ex.Message)
+                                End Try
+                            End Sub)
+        End If
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Timer.Dispose()
+    End Sub
+End Class
