@@ -1,5 +1,6 @@
 Imports System.Reflection
 Imports System.Windows.Forms
+Imports Microsoft.Win32
 Imports DRADEVIO.bt.psda.Core.DeviceManager
 
 ''' <summary>Tests that set MainModule.MyApp or process-wide state run alone, after the others.</summary>
@@ -17,8 +18,18 @@ Public MustInherit Class ProgramTest
     Protected ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "ProgramTest_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_OldDataHome As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME")
     Private ReadOnly m_OldApp As CMyApp = MainModule.MyApp
+    Private Const SETTINGS_KEY As String = "SOFTWARE\DRADEVIO\PSDAV4\Core"
+    Private ReadOnly m_Settings As New Dictionary(Of String, Dictionary(Of String, Object))
 
     Protected Sub New()
+        ' The password lock and the online check live in the registry: each test starts without
+        ' them, and Dispose puts back what was there.
+        For Each name As String In {"protect", "onlinecheck"}
+            Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(SETTINGS_KEY & "\" & name)
+                If key IsNot Nothing Then m_Settings(name) = key.GetValueNames().ToDictionary(Function(n) n, Function(n) key.GetValue(n))
+            End Using
+            Registry.CurrentUser.DeleteSubKeyTree(SETTINGS_KEY & "\" & name, False)
+        Next
         Directory.CreateDirectory(m_Folder)
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
         MainModule.MyApp = New CMyApp()
@@ -34,7 +45,35 @@ Public MustInherit Class ProgramTest
         Next
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_OldDataHome)
         MainModule.MyApp = m_OldApp
+        For Each name As String In {"protect", "onlinecheck"}
+            Registry.CurrentUser.DeleteSubKeyTree(SETTINGS_KEY & "\" & name, False)
+            If m_Settings.ContainsKey(name) Then
+                Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(SETTINGS_KEY & "\" & name)
+                    For Each pair In m_Settings(name)
+                        key.SetValue(pair.Key, pair.Value)
+                    Next
+                End Using
+            End If
+        Next
         Directory.Delete(m_Folder, True)
+    End Sub
+
+    ''' <summary>
+    ''' Starts the main window (its start-up message answered and forgotten), runs act on it with
+    ''' the driver answering the dialogs it opens, and checks that every step was reached.
+    ''' </summary>
+    Friend Shared Sub RunMain(ByVal driver As FormDriver, ByVal act As Action(Of UI.MDIMain.MDIMainForm))
+        Using main As New UI.MDIMain.MDIMainForm()
+            main.Show()
+            Application.DoEvents()
+            driver.Messages.Clear()
+            act(main)
+            ' The idle-lock watcher outlives its window; a later test's window has its own.
+            Dim watcher As AppUtility.CTimeOutWatcher = GetField(Of AppUtility.CTimeOutWatcher)(main, "myTimeOutWatcher")
+            watcher.StopMonitor()
+            Application.RemoveMessageFilter(watcher)
+        End Using
+        Assert.True(driver.Done, "not reached: " & driver.Pending & "; messages: " & String.Join(" | ", driver.Messages))
     End Sub
 
     Protected Shared Function GetField(Of T)(ByVal target As Object, ByVal name As String) As T
@@ -46,7 +85,7 @@ End Class
 ''' Answers the program's dialogs as they come to the top, one step per dialog in the order given;
 ''' message boxes are answered with Answer and their text kept. A step runs posted, so one that
 ''' opens a further modal dialog leaves the timer free to answer that; a step waits for its
-''' ready check, and for the top form to change after the step before. A dialog left waiting
+''' ready check, and for the step before to end or the top form to change. A dialog left waiting
 ''' for a minute is cancelled and named in Messages, so a broken job fails instead of hanging.
 ''' </summary>
 Friend Class FormDriver
@@ -63,6 +102,24 @@ Friend Class FormDriver
         AddHandler m_Timer.Tick, AddressOf Tick
         m_Timer.Start()
     End Sub
+
+    ''' <summary>A file dialog (Mono's own form): types the path into its name box and presses its OK button.</summary>
+    Public Function ThenFile(ByVal path As String) As FormDriver
+        m_Steps.Add(Tuple.Create(Of Type, Func(Of Form, Boolean), Action(Of Form))(Nothing, Function(f) f.GetType().Name = "DialogForm",
+            Sub(f)
+                Dim controls As New List(Of Control)
+                Dim visit As Action(Of Control) = Sub(c)
+                                                      controls.Add(c)
+                                                      For Each child As Control In c.Controls
+                                                          visit(child)
+                                                      Next
+                                                  End Sub
+                visit(f)
+                controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                controls.OfType(Of Button)().First(Function(b) b.Text.Contains("Save") OrElse b.Text.Contains("Open")).PerformClick()
+            End Sub))
+        Return Me
+    End Function
 
     Public Function [Then](Of T As Form)(ByVal action As Action(Of T), Optional ByVal ready As Func(Of T, Boolean) = Nothing) As FormDriver
         m_Steps.Add(Tuple.Create(Of Type, Func(Of Form, Boolean), Action(Of Form))(GetType(T),
@@ -85,7 +142,7 @@ Friend Class FormDriver
 
     Public ReadOnly Property Pending As String
         Get
-            Return String.Join(", ", m_Steps.Select(Function(s) s.Item1.Name))
+            Return String.Join(", ", m_Steps.Select(Function(s) If(s.Item1 Is Nothing, "file dialog", s.Item1.Name)))
         End Get
     End Property
 
@@ -106,7 +163,7 @@ Friend Class FormDriver
             Return
         End If
         If top IsNot m_Fired Then m_Fired = Nothing
-        If m_Fired Is Nothing AndAlso m_Steps.Count > 0 AndAlso m_Steps(0).Item1 Is top.GetType() AndAlso m_Steps(0).Item2(top) Then
+        If m_Fired Is Nothing AndAlso m_Steps.Count > 0 AndAlso (m_Steps(0).Item1 Is Nothing OrElse m_Steps(0).Item1 Is top.GetType()) AndAlso m_Steps(0).Item2(top) Then
             m_Fired = top
             m_Deadline = Date.Now.AddMinutes(1)
             Dim action As Action(Of Form) = m_Steps(0).Item3
@@ -117,6 +174,7 @@ Friend Class FormDriver
                                 Catch ex As Exception
                                     Messages.Add(top.GetType().Name & ": " & ex.Message)
                                 End Try
+                                m_Fired = Nothing
                             End Sub)
         End If
     End Sub

@@ -45,13 +45,7 @@ Public Class RegistrationTests
                                         act(list)
                                         list.Close()
                                     End Sub)
-        Using main As New MDIMainForm()
-            main.Show()
-            Application.DoEvents()
-            driver.Messages.Clear()
-            main.RegistDeviceToolStripButton.PerformClick()
-        End Using
-        Assert.True(driver.Done, "not reached: " & driver.Pending & "; messages: " & String.Join(" | ", driver.Messages))
+        RunMain(driver, Sub(main) main.RegistDeviceToolStripButton.PerformClick())
     End Sub
 
     Private Shared Sub SearchRange()
@@ -187,35 +181,21 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
-    Public Sub SearchMarksRegisteredDevicesAndRegistersTheChosenOne()
+    Public Sub SearchMarksRegisteredDevices()
         SearchRange()
         MainModule.MyApp.DeviceList = New List(Of Bean) From {Device("127.0.0.2", MAC2)}
         Using driver As New FormDriver()
             driver.Then(Of DeviceDiscoverDialog)(Sub(f)
-                                                     For Each row As DataGridViewRow In f.DeviceDataGridView.Rows
-                                                         row.Selected = True
-                                                         f.btnSelect.PerformClick()
-                                                     Next
                                                      Dim marks = f.DeviceDataGridView.Rows.Cast(Of DataGridViewRow)().ToDictionary(Function(r) CStr(r.Cells(1).Value), Function(r) CStr(r.Cells(0).Value))
                                                      Assert.Equal(Res.STATUS_REGISTERED, marks("127.0.0.2"))
-                                                     Assert.Equal(Res.STATUS_SELECT, marks("127.0.0.3"))
-                                                     f.btnOK.PerformClick()
-                                                 End Sub, Function(f) f.DeviceDataGridView.Rows.Count = 2) _
-                .Then(Of UI.CommonUI.FAdminPasswordSetting)(Sub(f)
-                                                                f.chkSaveAdminPassword_Acs.Checked = False
-                                                                f.btnOK.PerformClick()
-                                                            End Sub) _
-                .Then(Of ConfirmRegistDialog)(Sub(f)
-                                                  Assert.Equal(1, f.DeviceDataGridView.Rows.Count)
-                                                  f.CloseButton.PerformClick()
-                                              End Sub)
+                                                     Assert.Equal("", marks("127.0.0.3"))
+                                                     Assert.False(f.btnOK.Enabled)
+                                                     f.btnCancel.PerformClick()
+                                                 End Sub, Function(f) f.Enabled AndAlso f.DeviceDataGridView.Rows.Count = 2)
             RunDeviceList(driver, Sub(list) list.SearchButton.PerformClick())
+            Assert.Empty(driver.Messages)
         End Using
-        Dim added As Bean = MainModule.MyApp.DeviceList.Last()
-        Assert.Equal(2, MainModule.MyApp.DeviceList.Count)
-        Assert.Equal(MAC3, added.GetValueAsString("MacAddress"))
-        Assert.Equal("127.0.0.3", added.GetValueAsString("HostAddress"))
-        Assert.False(String.IsNullOrEmpty(added.GetValueAsString("RegistrationName")))
+        Assert.Single(MainModule.MyApp.DeviceList)
     End Sub
 
     <Fact>

@@ -1,7 +1,6 @@
 Imports System.Collections.ObjectModel
 Imports System.Reflection
 Imports System.Windows.Forms
-Imports Microsoft.Win32
 Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
 Imports DRADEVIO.bt.psda.Core.DeviceManager
 Imports DRADEVIO.bt.psda.Core.DeviceManager.AppOption.AutoProtect
@@ -15,7 +14,6 @@ Imports Res = DRADEVIO.bt.psda.Core.DeviceManager.My.Resources.Resources
 Public Class StartupTests
     Inherits ProgramTest
 
-    Private Const PROTECT_KEY As String = "SOFTWARE\DRADEVIO\PSDAV4\Core\protect"
     Private ReadOnly m_AutoFiles As New List(Of String)
 
     Public Overrides Sub Dispose()
@@ -118,30 +116,17 @@ Public Class StartupTests
 
     <Fact>
     Public Sub InitialSettingRefusesBadPasswordsAndSavesAGoodOne()
-        Dim saved As RegistryKey = Registry.CurrentUser.OpenSubKey(PROTECT_KEY)
-        Dim values As Dictionary(Of String, Object) = If(saved Is Nothing, Nothing, saved.GetValueNames().ToDictionary(Function(n) n, Function(n) saved.GetValue(n)))
-        Try
-            Dim result As DialogResult
-            Assert.Equal(Res.COMMON_INPUTERROR_PASSWORD_LETTER4, ClickOK("abc", "abc", result))
-            Assert.Equal(Res.COMMON_INPUTERROR_NOTASCII, ClickOK("pässwort", "pässwort", result))
-            Assert.Equal(Res.COMMON_INPUTERROR_PASSWORD_NOTSAME, ClickOK("abcd", "abce", result))
-            Assert.Equal(DialogResult.None, result)
-            Assert.Null(ClickOK("abcd", "abcd", result))
-            Assert.Equal(DialogResult.OK, result)
+        Dim result As DialogResult
+        Assert.Equal(Res.COMMON_INPUTERROR_PASSWORD_LETTER4, ClickOK("abc", "abc", result))
+        Assert.Equal(Res.COMMON_INPUTERROR_NOTASCII, ClickOK("pässwort", "pässwort", result))
+        Assert.Equal(Res.COMMON_INPUTERROR_PASSWORD_NOTSAME, ClickOK("abcd", "abce", result))
+        Assert.Equal(DialogResult.None, result)
+        Assert.Null(ClickOK("abcd", "abcd", result))
+        Assert.Equal(DialogResult.OK, result)
 
-            Dim setting As New CProtectSetting()
-            Assert.True(setting.UseProtect)
-            Assert.True(setting.checkPassword("abcd"))
-            Assert.False(setting.checkPassword("abce"))
-        Finally
-            Registry.CurrentUser.DeleteSubKeyTree(PROTECT_KEY, False)
-            If values IsNot Nothing Then
-                Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(PROTECT_KEY)
-                    For Each pair In values
-                        key.SetValue(pair.Key, pair.Value)
-                    Next
-                End Using
-            End If
-        End Try
+        Dim setting As New CProtectSetting()
+        Assert.True(setting.UseProtect)
+        Assert.True(setting.checkPassword("abcd"))
+        Assert.False(setting.checkPassword("abce"))
     End Sub
 End Class

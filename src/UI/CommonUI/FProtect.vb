@@ -12,9 +12,9 @@ Public Class FProtect
         Dim protectSetting As AppOption.AutoProtect.CProtectSetting = MainModule.MyApp.AutoProtectSetting
         Dim isMatch = protectSetting.checkPassword(Me.txtPassword.Text)
         If isMatch Then
+            Me.bolUnlockOK = True
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.lblMessage.Visible = False
-            Me.bolUnlockOK = True
         Else
             Me.lblMessage.Visible = True
             Me.txtPassword.Focus()
