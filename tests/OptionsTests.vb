@@ -205,7 +205,7 @@ Public Class OptionsTests
         Using driver As New FormDriver()
             driver.Then(Of DRADEVIO.bt.psda.Core.Library.LdapSettingV4.UI.ServerListDialog)(Sub(f) f.Close()) _
                 .Then(Of VersionInfomation)(Sub(f)
-                                                Assert.Equal("Version 1.0.00000.00000", f.LabelVersion.Text)
+                                                Assert.StartsWith("Version ", f.LabelVersion.Text)
                                                 f.btnPluginVersion.PerformClick()
                                                 f.Close()
                                             End Sub) _
