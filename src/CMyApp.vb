@@ -1,4 +1,4 @@
-﻿Imports System.Collections.ObjectModel
+Imports System.Collections.ObjectModel
 Imports DRADEVIO.bt.psda.Core.DeviceManager.AppInit
 Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
 Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader.proxyclass

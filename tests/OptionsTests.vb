@@ -137,6 +137,20 @@ Public Class OptionsTests
         Assert.False(MainModule.MyApp.AppContext.GetValueAsBoolean("MinimizeToTaskTray"))
     End Sub
 
+    Private Shared Function Decrypt(ByVal password As String) As Action(Of FInputDecryptPassword)
+        Return Sub(f)
+                   f.txtPassword.Text = password
+                   f.btnOK.PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Selects the first device of the import wizard's first page.</summary>
+    Private Shared Sub ChooseFirst(ByVal wizard As ImportDeviceWizard)
+        Dim choose = DirectCast(wizard.WizardPanel.Controls(0), ImportDeviceWizardPanel1)
+        choose.DeviceDataGridView.Rows(0).Selected = True
+        choose.btnSelect.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub ExportedDevicesComeBackOnlyWithThePasswordAndOnlyIfNew()
         Dim file As String = Path.Combine(m_Folder, "list.psa")
@@ -159,29 +173,16 @@ Public Class OptionsTests
                                                  secret.txtPasswordConfirm.Text = "secret"
                                                  f.btnNext.PerformClick()
                                              End Sub) _
-                .ThenFile(file).Then(Of FInputDecryptPassword)(Sub(f)
-                                                                   f.txtPassword.Text = "wrong"
-                                                                   f.btnOK.PerformClick()
-                                                               End Sub) _
-                .ThenFile(file).Then(Of FInputDecryptPassword)(Sub(f)
-                                                                   f.txtPassword.Text = "secret"
-                                                                   f.btnOK.PerformClick()
-                                                               End Sub) _
+                .ThenFile(file).Then(Decrypt("wrong")) _
+                .ThenFile(file).Then(Decrypt("secret")) _
                 .Then(Of ImportDeviceWizard)(Sub(f)
-                                                 Dim choose = DirectCast(f.WizardPanel.Controls(0), ImportDeviceWizardPanel1)
-                                                 choose.DeviceDataGridView.Rows(0).Selected = True
-                                                 choose.btnSelect.PerformClick()
+                                                 ChooseFirst(f)
                                                  Assert.False(f.btnNext.Enabled)
                                                  f.btnCancel.PerformClick()
                                              End Sub) _
-                .ThenFile(file).Then(Of FInputDecryptPassword)(Sub(f)
-                                                                   f.txtPassword.Text = "secret"
-                                                                   f.btnOK.PerformClick()
-                                                               End Sub) _
+                .ThenFile(file).Then(Decrypt("secret")) _
                 .Then(Of ImportDeviceWizard)(Sub(f)
-                                                 Dim choose = DirectCast(f.WizardPanel.Controls(0), ImportDeviceWizardPanel1)
-                                                 choose.DeviceDataGridView.Rows(0).Selected = True
-                                                 choose.btnSelect.PerformClick()
+                                                 ChooseFirst(f)
                                                  f.btnNext.PerformClick()
                                              End Sub) _
                 .Then(Of ImportDeviceWizard)(Sub(f) f.btnNext.PerformClick(),

@@ -86,32 +86,18 @@ Public Class StartupTests
 
     ''' <summary>
     ''' Fills the real first-launch form, clicks OK and returns the text of the message box it
-    ''' showed (Nothing if none). A form timer, run by MessageBox's modal loop, reads the text of
-    ''' Mono's MessageBoxForm (drawn, not in a child control: its field msgbox_text) and closes it.
+    ''' showed (Nothing if none).
     ''' </summary>
     Private Shared Function ClickOK(ByVal password As String, ByVal retype As String, ByRef result As DialogResult) As String
-        Dim message As String = Nothing
-        Using form As New FInitialSetting(), timer As New Timer With {.Interval = 100}
+        Using form As New FInitialSetting(), driver As New FormDriver()
             form.Show()
             form.UseProtect = True
             form.txtPassword.Text = password
             form.txtPasswordRetype.Text = retype
-            AddHandler timer.Tick,
-                Sub()
-                    For Each open As Form In Application.OpenForms
-                        If open.GetType().Name = "MessageBoxForm" Then
-                            message = CStr(open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(open))
-                            open.Close()
-                            Exit For
-                        End If
-                    Next
-                End Sub
-            timer.Start()
             form.btnOK.PerformClick()
-            timer.Stop()
             result = form.DialogResult
+            Return driver.Messages.SingleOrDefault()
         End Using
-        Return message
     End Function
 
     <Fact>
