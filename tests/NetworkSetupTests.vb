@@ -2,7 +2,6 @@ Imports System.Windows.Forms
 Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
 Imports DRADEVIO.bt.psda.Core.DeviceManager
 Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.NetworkSetup
-Imports DRADEVIO.bt.psda.Core.Library.DeviceDiscoveryLib.DataModel
 Imports DRADEVIO.bt.psda.Core.Library.SnmpLib
 Imports Res = DRADEVIO.bt.psda.Core.DeviceManager.My.Resources.Resources
 
@@ -19,11 +18,7 @@ Public Class NetworkSetupTests
 
     <Fact>
     Public Sub SettingsAreReadCheckedWrittenAndFollowedByTheRegisteredDevice()
-        Dim manager As New CSnmpSettingManager(MainModule.MyApp.AppContext.GetValueAsString("CoreDocumentFolder") & "\searchsetting.bin")
-        manager.Init()
-        manager.SettingList.Add(New Hashtable() From {{"Mode", CSnmpSettingManager.SearchModeEnum.RANGE}, {"IpAddress", "127.0.0.0"},
-            {"SubnetMask", "255.255.255.248"}, {"CommunityName", "public"}, {"DiscoveryUserName", ""}, {"ContextName", ""}, {"Port", 161}})
-        manager.Save()
+        SearchRange()
         ' Both stand-ins registered, so whichever row the search leaves selected is a registered device.
         Dim registered As New List(Of Bean)
         For Each address As String In {"127.0.0.2", "127.0.0.3"}

@@ -2,6 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports Microsoft.Win32
 Imports DRADEVIO.bt.psda.Core.DeviceManager
+Imports DRADEVIO.bt.psda.Core.Library.DeviceDiscoveryLib.DataModel
 
 ''' <summary>Tests that set MainModule.MyApp or process-wide state run alone, after the others.</summary>
 <CollectionDefinition("App", DisableParallelization:=True)>
@@ -74,6 +75,15 @@ Public MustInherit Class ProgramTest
             Application.RemoveMessageFilter(watcher)
         End Using
         Assert.True(driver.Done, "not reached: " & driver.Pending & "; messages: " & String.Join(" | ", driver.Messages))
+    End Sub
+
+    ''' <summary>Saves the search range 127.0.0.0/29 (both stand-ins), as the search-range dialog does.</summary>
+    Protected Shared Sub SearchRange()
+        Dim manager As New CSnmpSettingManager(MainModule.MyApp.AppContext.GetValueAsString("CoreDocumentFolder") & "\searchsetting.bin")
+        manager.Init()
+        manager.SettingList.Add(New Hashtable() From {{"Mode", CSnmpSettingManager.SearchModeEnum.RANGE}, {"IpAddress", "127.0.0.0"},
+            {"SubnetMask", "255.255.255.248"}, {"CommunityName", "public"}, {"DiscoveryUserName", ""}, {"ContextName", ""}, {"Port", 161}})
+        manager.Save()
     End Sub
 
     Protected Shared Function GetField(Of T)(ByVal target As Object, ByVal name As String) As T

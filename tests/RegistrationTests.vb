@@ -10,7 +10,6 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.DeviceRegist.UpdateHostAddress
 Imports DRADEVIO.bt.psda.Core.DeviceManager.Utility
 Imports DRADEVIO.bt.psda.Core.DeviceManager.Utility.DataConvert
 Imports DRADEVIO.bt.psda.Core.DeviceManager.Utility.UIUtility
-Imports DRADEVIO.bt.psda.Core.Library.DeviceDiscoveryLib.DataModel
 Imports DRADEVIO.bt.psa.v3.Library.Sdk2Snmp
 Imports Res = DRADEVIO.bt.psda.Core.DeviceManager.My.Resources.Resources
 
@@ -46,14 +45,6 @@ Public Class RegistrationTests
                                         list.Close()
                                     End Sub)
         RunMain(driver, Sub(main) main.RegistDeviceToolStripButton.PerformClick())
-    End Sub
-
-    Private Shared Sub SearchRange()
-        Dim manager As New CSnmpSettingManager(MainModule.MyApp.AppContext.GetValueAsString("CoreDocumentFolder") & "\searchsetting.bin")
-        manager.Init()
-        manager.SettingList.Add(New Hashtable() From {{"Mode", CSnmpSettingManager.SearchModeEnum.RANGE}, {"IpAddress", "127.0.0.0"},
-            {"SubnetMask", "255.255.255.248"}, {"CommunityName", "public"}, {"DiscoveryUserName", ""}, {"ContextName", ""}, {"Port", 161}})
-        manager.Save()
     End Sub
 
     <Fact>
