@@ -211,7 +211,7 @@ Public Class OptionsTests
                                                 f.Close()
                                             End Sub) _
                 .Then(Of PluginVersion)(Sub(f)
-                                            Assert.Equal(0, f.VersionDataGrid.Rows.Count)
+                                            Assert.Equal("Sample plug-in", f.VersionDataGrid.Rows(0).Cells(0).Value)
                                             f.btnOK.PerformClick()
                                         End Sub) _
                 .Then(Of FHostAddressSetting)(Sub(f)
