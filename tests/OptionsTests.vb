@@ -114,6 +114,8 @@ Public Class OptionsTests
         Using driver As New FormDriver()
             driver.Then(Of GeneralOptionDialog)(Sub(f)
                                                     Dim display = Page(Of GeneralOptionDialogPanel3)(f, 2)
+                                                    ' The stand-in plugin's device item is offered as a column.
+                                                    Assert.Contains("Sample note", display.DeviceViewOptionCheckListBox.Items.Cast(Of Object)().Select(Function(i) i.ToString()))
                                                     For i As Integer = 0 To display.DeviceViewOptionCheckListBox.Items.Count - 1
                                                         display.DeviceViewOptionCheckListBox.SetItemChecked(i, False)
                                                     Next
@@ -211,7 +213,7 @@ Public Class OptionsTests
                                                 f.Close()
                                             End Sub) _
                 .Then(Of PluginVersion)(Sub(f)
-                                            Assert.Equal("Sample plug-in", f.VersionDataGrid.Rows(0).Cells(0).Value)
+                                            Assert.Contains("Sample plug-in", f.VersionDataGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
                                             f.btnOK.PerformClick()
                                         End Sub) _
                 .Then(Of FHostAddressSetting)(Sub(f)

@@ -106,6 +106,10 @@ Public Class RegistrationTests
                                                      f.btnOK.PerformClick()
                                                  End Sub) _
                 .Then(Of EditDeviceForm)(Sub(f)
+                                             ' The stand-in plugin's page.
+                                             f.trvCatetory.SelectedNode = f.trvCatetory.Nodes(5)
+                                             f.pnlSetting.Controls(0).Controls.OfType(Of TextBox)().Single().Text = "Back room"
+                                             f.trvCatetory.SelectedNode = f.trvCatetory.Nodes(0)
                                              Dim basic As FEditInfoPanel1 = DirectCast(f.pnlSetting.Controls(0), FEditInfoPanel1)
                                              basic.txtRegisterName.Text = " "
                                              f.btnOK.PerformClick()
@@ -123,6 +127,7 @@ Public Class RegistrationTests
         Assert.Equal("Front desk", saved.GetValueAsString("RegistrationName"))
         Assert.Equal("Lab", saved.GetValueAsString("GroupName"))
         Assert.Equal("127.0.0.2", saved.GetValueAsString("HostAddress"))
+        Assert.Equal("Back room", saved.GetValueAsString("SampleNote"))
     End Sub
 
     <Fact>
@@ -155,8 +160,9 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
-    Public Sub DeleteAsksFirst()
-        MainModule.MyApp.DeviceList = New List(Of Bean) From {Device("127.0.0.2", MAC2), Device("127.0.0.3", MAC3)}
+    Public Sub DeleteAsksFirstAndTellsThePlugin()
+        Dim deleted As Bean = Device("127.0.0.2", MAC2)
+        MainModule.MyApp.DeviceList = New List(Of Bean) From {deleted, Device("127.0.0.3", MAC3)}
         Using driver As New FormDriver()
             RunDeviceList(driver, Sub(list)
                                       list.DeviceDataGridView.Rows(0).Selected = True
@@ -169,6 +175,9 @@ Public Class RegistrationTests
             Assert.Equal({Res.DEVICELIST_CONFIRM_DELETE, Res.DEVICELIST_CONFIRM_DELETE}, driver.Messages)
         End Using
         Assert.Equal(MAC3, MainModule.MyApp.DeviceList.Single().GetValueAsString("MacAddress"))
+        ' The stand-in plugin's delete hook was told.
+        Dim plugin As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("SamplePlugin.CSamplePlugin")).First(Function(t) t IsNot Nothing)
+        Assert.Contains(deleted.GetValueAsString("Key"), DirectCast(plugin.GetField("DeletedKeys").GetValue(Nothing), Specialized.StringCollection).Cast(Of String)())
     End Sub
 
     <Fact>

@@ -129,8 +129,8 @@ End Class
 ''' <summary>
 ''' Every action of the stand-in: a window listing the target devices. The host shows it as an
 ''' MDI child for an internal action; otherwise Execute shows it. While it is open it has reported
-''' the access start, locked the first device, changed its "SampleNote" and unlocked it; closing
-''' reports the access end and the exit.
+''' the access start, changed the first device's "SampleNote" and holds that device's edit lock;
+''' closing unlocks it and reports the access end and the exit.
 ''' </summary>
 Public Class FSampleAction
     Inherits Form
@@ -178,7 +178,6 @@ Public Class FSampleAction
             Dim changed As Bean = device.Copy()
             changed.SetValue("SampleNote", "Seen by " & m_ActionId)
             RaiseEvent OnDeviceInfoChanged(Me, New DeviceInfoChangedEventArgs(changed, New StringCollection From {"SampleNote"}))
-            RaiseEvent OnDeviceInfoEditLock(Me, New EditLockEventArgs(key, m_PluginId, m_ExtensionId, m_ActionId, True))
         End If
         If MdiParent Is Nothing Then
             Show()
@@ -189,6 +188,7 @@ Public Class FSampleAction
     Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
         MyBase.OnFormClosed(e)
         If m_AccessInfo IsNot Nothing AndAlso m_Devices.Count > 0 Then
+            RaiseEvent OnDeviceInfoEditLock(Me, New EditLockEventArgs(m_Targets(0), m_PluginId, m_ExtensionId, m_ActionId, True))
             m_AccessInfo.SetValue("EndDatetime", DateTime.Now)
             m_AccessInfo.SetValue("IsRunning", False)
             RaiseEvent OnAccess(Me, New DeviceAccessEventArgs(m_AccessInfo, True))
