@@ -9,6 +9,7 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader
 Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader.proxyclass
 Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.utility
 Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.DeviceRegist
+Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.DeviceRegist.ImportFromPlugin
 Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.Launcher
 Imports DRADEVIO.bt.psda.Core.DeviceManager.Version
 Imports Res = DRADEVIO.bt.psda.Core.DeviceManager.My.Resources.Resources
@@ -79,6 +80,9 @@ Public Class PluginTests
                                 Assert.Equal({Res.MESSAGE_ERROR_NOTALLOWMULTIINSTANCE}, driver.Messages)
                                 action.Close()
                                 Assert.Empty(MainModule.MyApp.RunningOperationList)
+                                main.ShowAccessLogMenu.PerformClick()
+                                Dim log As DataGridView = main.MdiChildren.OfType(Of UI.AccessHistory.AccessHistoryWindow)().Single().HistoryDataGridView
+                                Assert.True(log.Rows(0).Cells.Cast(Of DataGridViewCell)().Any(Function(c) "Front desk".Equals(c.Value)))
                             End Sub)
         End Using
         Dim history As Bean = MainModule.MyApp.AccessHistoryList.Single()
@@ -164,6 +168,30 @@ Public Class PluginTests
         Finally
             System.IO.File.Delete(file)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub OldVersionDevicesComeInThroughTheImportHookAfterTheirCheck()
+        Dim registered As Bean = TwoDevices()(0)
+        MainModule.MyApp.DeviceList = New List(Of Bean) From {registered}
+        Using driver As New FormDriver()
+            driver.Then(Of ImportDeviceWizard)(Sub(f)
+                                                   Dim choose = DirectCast(f.WizardPanel.Controls(0), ImportDeviceWizardPanel1)
+                                                   ' The hook's 127.0.0.2 is registered already and can't be chosen.
+                                                   choose.DeviceDataGridView.ClearSelection()
+                                                   choose.DeviceDataGridView.Rows(1).Selected = True
+                                                   ' The page's buttons follow the grid's key and mouse events.
+                                                   choose.GetType().GetMethod("DeviceDataGridView_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(choose, {Nothing, Nothing})
+                                                   choose.btnSelect.PerformClick()
+                                                   f.btnNext.PerformClick()
+                                               End Sub) _
+                .Then(Of ImportDeviceWizard)(Sub(f) f.btnNext.PerformClick(),
+                                             Function(f) f.btnNext.Enabled AndAlso TypeOf f.WizardPanel.Controls(0) Is ImportDeviceWizardPanel2)
+            RunMain(driver, Sub(main) main.FileDeviceImportOldVersion.DropDownItems(0).PerformClick())
+        End Using
+        Assert.Equal({"127.0.0.2", "127.0.0.3"}, MainModule.MyApp.DeviceList.Select(Function(d) d.GetValueAsString("HostAddress")))
+        Dim plugin As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("SamplePlugin.CSamplePlugin")).First(Function(t) t IsNot Nothing)
+        Assert.Equal("Earlier 127.0.0.3", DirectCast(plugin.GetField("RegisteredFromImport").GetValue(Nothing), List(Of Bean)).Last().GetValueAsString("RegistrationName"))
     End Sub
 
     <Fact>
