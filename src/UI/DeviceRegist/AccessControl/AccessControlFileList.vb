@@ -378,7 +378,7 @@ Public Class AccessControlFileList
         Dim aBean As Bean = DirectCast(target, Bean)
 
         'すでに同じ機器があるかを調べる
-        If CDeviceUtility.IsDuplicate(aBean, Me.m_DeviceList) = True Then
+        If CDeviceUtility.IsDuplicate(aBean, Me.m_AccessLimitDeviceList) = True Then
             MessageBox.Show(My.Resources.STATUS_ERROR_ALREADYREGISTEREDMFP, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return
         End If
@@ -399,9 +399,9 @@ Public Class AccessControlFileList
                 ' The edited bean is stored under its Key, so a later add with the same Key
                 ' replaces the entry.
                 Me.m_DeviceListHash(aBean.GetValueAsString("Key")) = vDoEdit.TargetData
-                Me.m_DeviceList.Add(aBean)
+                Me.m_AccessLimitDeviceList.Add(aBean)
 
-                Me.AddToDeviceList(aBean)
+                Me.updateList()
             End If
         Catch ex As Exception
         Finally
