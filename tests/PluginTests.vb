@@ -146,13 +146,12 @@ Public Class PluginTests
         Dim file As String = Path.Combine(Application.StartupPath, name)
         System.IO.File.WriteAllText(file, "<autoexec pluginid=""sample"" extensionid=""functions"" actionid=""show""><TargetDeviceList><Key>" & devices(1).GetValueAsString("Key") & "</Key></TargetDeviceList></autoexec>")
         Try
-            Dim parse = Sub(parser As String, args As String()) GetType(CMyApp).GetMethod(parser, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(MainModule.MyApp, {New ObjectModel.ReadOnlyCollection(Of String)(args)})
             Using driver As New FormDriver()
                 RunMain(driver, Sub(main)
                                     ' The program reads the command line as its window loads, before the
                                     ' launcher's first Shown runs the auto list; here a launcher opened afresh does.
-                                    parse("updateStartupFlag", {"-auto", name})
-                                    parse("updateStartupPluginID", {"-p", "home"})
+                                    Parse("updateStartupFlag", "-auto", name)
+                                    Parse("updateStartupPluginID", "-p", "home")
                                     MainModule.MyApp.Launched = False
                                     LauncherOf(main).Close()
                                     main.ShowMainPanelMenu.PerformClick()
@@ -190,8 +189,7 @@ Public Class PluginTests
             RunMain(driver, Sub(main) main.FileDeviceImportOldVersion.DropDownItems(0).PerformClick())
         End Using
         Assert.Equal({"127.0.0.2", "127.0.0.3"}, MainModule.MyApp.DeviceList.Select(Function(d) d.GetValueAsString("HostAddress")))
-        Dim plugin As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("SamplePlugin.CSamplePlugin")).First(Function(t) t IsNot Nothing)
-        Assert.Equal("Earlier 127.0.0.3", DirectCast(plugin.GetField("RegisteredFromImport").GetValue(Nothing), List(Of Bean)).Last().GetValueAsString("RegistrationName"))
+        Assert.Equal("Earlier 127.0.0.3", SamplePluginRecord(Of List(Of Bean))("RegisteredFromImport").Last().GetValueAsString("RegistrationName"))
     End Sub
 
     <Fact>

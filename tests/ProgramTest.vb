@@ -86,6 +86,17 @@ Public MustInherit Class ProgramTest
         manager.Save()
     End Sub
 
+    ''' <summary>Calls a private command-line parser of CMyApp as the program does.</summary>
+    Protected Shared Sub Parse(ByVal parser As String, ByVal ParamArray args() As String)
+        GetType(CMyApp).GetMethod(parser, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(MainModule.MyApp, {New ObjectModel.ReadOnlyCollection(Of String)(args)})
+    End Sub
+
+    ''' <summary>A list the stand-in plugin (loaded by the program) keeps of what its hooks were told.</summary>
+    Protected Shared Function SamplePluginRecord(Of T)(ByVal name As String) As T
+        Dim plugin As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("SamplePlugin.CSamplePlugin")).First(Function(p) p IsNot Nothing)
+        Return DirectCast(plugin.GetField(name).GetValue(Nothing), T)
+    End Function
+
     Protected Shared Function GetField(Of T)(ByVal target As Object, ByVal name As String) As T
         Return DirectCast(target.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(target), T)
     End Function

@@ -176,8 +176,7 @@ Public Class RegistrationTests
         End Using
         Assert.Equal(MAC3, MainModule.MyApp.DeviceList.Single().GetValueAsString("MacAddress"))
         ' The stand-in plugin's delete hook was told.
-        Dim plugin As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("SamplePlugin.CSamplePlugin")).First(Function(t) t IsNot Nothing)
-        Assert.Contains(deleted.GetValueAsString("Key"), DirectCast(plugin.GetField("DeletedKeys").GetValue(Nothing), Specialized.StringCollection).Cast(Of String)())
+        Assert.Contains(deleted.GetValueAsString("Key"), SamplePluginRecord(Of Specialized.StringCollection)("DeletedKeys").Cast(Of String)())
     End Sub
 
     <Fact>

@@ -1,5 +1,3 @@
-Imports System.Collections.ObjectModel
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
 Imports DRADEVIO.bt.psda.Core.DeviceManager
@@ -42,11 +40,6 @@ Public Class StartupTests
         Assert.False(MainModule.MyApp.IsFirstLaunch)
         Assert.Equal(25, MainModule.MyApp.AppContext.GetValueAsInteger("SnmpSearchTimeout"))
         Assert.Equal("127.0.0.5", MainModule.MyApp.DeviceList.Single().GetValueAsString("HostAddress"))
-    End Sub
-
-    ''' <summary>Calls a private command-line parser of CMyApp as the program does.</summary>
-    Private Shared Sub Parse(ByVal parser As String, ByVal ParamArray args() As String)
-        GetType(CMyApp).GetMethod(parser, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(MainModule.MyApp, {New ReadOnlyCollection(Of String)(args)})
     End Sub
 
     Private Function AutoFile(ByVal pluginid As String) As String
