@@ -205,6 +205,11 @@ Public Class OptionsTests
 
     <Fact>
     Public Sub LdapAboutAndHelpOpenFromTheMenus()
+        ' What CCommonUI.DoShowHelp hands to Help.ShowHelp: the program's help file and a topic.
+        Dim helpOf As Action(Of Form, HelpProvider) = Sub(form, help)
+                                                          Assert.Equal(Path.Combine(Application.StartupPath, "Help", "DeviceManager.chm"), help.HelpNamespace.Replace("\", Path.DirectorySeparatorChar))
+                                                          Assert.NotEmpty(help.GetHelpKeyword(form))
+                                                      End Sub
         Using driver As New FormDriver()
             driver.Then(Of DRADEVIO.bt.psda.Core.Library.LdapSettingV4.UI.ServerListDialog)(Sub(f) f.Close()) _
                 .Then(Of VersionInfomation)(Sub(f)
@@ -214,15 +219,15 @@ Public Class OptionsTests
                                             End Sub) _
                 .Then(Of PluginVersion)(Sub(f)
                                             Assert.Contains("Sample plug-in", f.VersionDataGrid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(0).Value)))
+                                            helpOf(f, f.HelpProvider1)
                                             f.btnOK.PerformClick()
                                         End Sub) _
                 .Then(Of FHostAddressSetting)(Sub(f)
-                                                  Dim help As HelpProvider = f.HelpProvider1
-                                                  Assert.Equal(Path.Combine(Application.StartupPath, "Help", "DeviceManager.chm"), help.HelpNamespace.Replace("\", Path.DirectorySeparatorChar))
-                                                  Assert.NotEmpty(help.GetHelpKeyword(f))
+                                                  helpOf(f, f.HelpProvider1)
                                                   f.Close()
                                               End Sub)
             RunMain(driver, Sub(main)
+                                helpOf(main, main.HelpProvider1)
                                 main.LdapServerSettingMenu.PerformClick()
                                 main.AboutToolStripMenuItem.PerformClick()
                                 Using add As New FHostAddressSetting()
@@ -231,5 +236,7 @@ Public Class OptionsTests
                             End Sub)
             Assert.Empty(driver.Messages)
         End Using
+        ' About and the splash show the program's copyright line (in a test the entry assembly is the runner).
+        Assert.Contains("SYVOZA JALNEVO", New ApplicationServices.AssemblyInfo(GetType(CMyApp).Assembly).Copyright)
     End Sub
 End Class

@@ -144,24 +144,15 @@ Public Class PluginTests
         Dim devices As Bean() = TwoDevices()
         Dim name As String = "PluginTests_" & Guid.NewGuid().ToString("N") & ".xml"
         Dim file As String = Path.Combine(Application.StartupPath, name)
-        System.IO.File.WriteAllText(file, "<autoexec pluginid=""sample"" extensionid=""functions"" actionid=""show""><TargetDeviceList><Key>" & devices(1).GetValueAsString("Key") & "</Key></TargetDeviceList></autoexec>")
+        System.IO.File.WriteAllText(file, "<autoexec pluginid=""sample"" extensionid=""bulk"" actionid=""all""><TargetDeviceList><Key>" & devices(0).GetValueAsString("Key") & "</Key><Key>" & devices(1).GetValueAsString("Key") & "</Key></TargetDeviceList></autoexec>")
         Try
+            StartWith("-auto", name, "-p", "home")
             Using driver As New FormDriver()
                 RunMain(driver, Sub(main)
-                                    ' The program reads the command line as its window loads, before the
-                                    ' launcher's first Shown runs the auto list; here a launcher opened afresh does.
-                                    Parse("updateStartupFlag", "-auto", name)
-                                    Parse("updateStartupPluginID", "-p", "home")
-                                    MainModule.MyApp.Launched = False
-                                    LauncherOf(main).Close()
-                                    main.ShowMainPanelMenu.PerformClick()
-                                    Dim until As Date = Date.Now.AddSeconds(5)
-                                    Do While ActionWindow("show") Is Nothing AndAlso Date.Now < until
-                                        Application.DoEvents()
-                                    Loop
-                                    Assert.Equal({"Back office"}, Listed(ActionWindow("show")))
+                                    Assert.True(WaitFor(Function() ActionWindow("all") IsNot Nothing), String.Join(" | ", driver.Messages))
+                                    Assert.Equal({"Front desk", "Back office"}, Listed(ActionWindow("all")))
                                     Assert.Contains(Res.LABEL_LAUNCH_HOME, LauncherOf(main).MainToolStrip.Items.OfType(Of ToolStripLabel)().Select(Function(l) l.Text))
-                                    ActionWindow("show").Close()
+                                    ActionWindow("all").Close()
                                 End Sub)
             End Using
         Finally
@@ -184,11 +175,18 @@ Public Class PluginTests
                                                    choose.btnSelect.PerformClick()
                                                    f.btnNext.PerformClick()
                                                End Sub) _
+                .Then(Of ImportDeviceWizard)(Sub(f)
+                                                 ' Back on the first page, only the chosen device is marked again.
+                                                 f.btnBack.PerformClick()
+                                                 f.btnNext.PerformClick()
+                                             End Sub, Function(f) f.btnNext.Enabled AndAlso TypeOf f.WizardPanel.Controls(0) Is ImportDeviceWizardPanel2) _
                 .Then(Of ImportDeviceWizard)(Sub(f) f.btnNext.PerformClick(),
                                              Function(f) f.btnNext.Enabled AndAlso TypeOf f.WizardPanel.Controls(0) Is ImportDeviceWizardPanel2)
             RunMain(driver, Sub(main) main.FileDeviceImportOldVersion.DropDownItems(0).PerformClick())
+            Assert.Empty(driver.Messages)
         End Using
         Assert.Equal({"127.0.0.2", "127.0.0.3"}, MainModule.MyApp.DeviceList.Select(Function(d) d.GetValueAsString("HostAddress")))
+        Assert.Equal(2, MainModule.MyApp.DeviceList.Select(Function(d) d.GetValueAsString("Key")).Distinct().Count())
         Assert.Equal("Earlier 127.0.0.3", SamplePluginRecord(Of List(Of Bean))("RegisteredFromImport").Last().GetValueAsString("RegistrationName"))
     End Sub
 

@@ -91,6 +91,21 @@ Public MustInherit Class ProgramTest
         GetType(CMyApp).GetMethod(parser, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(MainModule.MyApp, {New ObjectModel.ReadOnlyCollection(Of String)(args)})
     End Sub
 
+    ''' <summary>Gives the program a command line as its start does: CMyApp's Startup reads -p, the main window's Load the rest.</summary>
+    Protected Shared Sub StartWith(ByVal ParamArray args() As String)
+        GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(MainModule.MyApp, New ObjectModel.ReadOnlyCollection(Of String)(args))
+        Parse("updateStartupPluginID", args)
+    End Sub
+
+    ''' <summary>Lets the window system's events through until the check holds or five seconds pass.</summary>
+    Protected Shared Function WaitFor(ByVal check As Func(Of Boolean)) As Boolean
+        Dim until As Date = Date.Now.AddSeconds(5)
+        Do Until check() OrElse Date.Now > until
+            Application.DoEvents()
+        Loop
+        Return check()
+    End Function
+
     ''' <summary>A list the stand-in plugin (loaded by the program) keeps of what its hooks were told.</summary>
     Protected Shared Function SamplePluginRecord(Of T)(ByVal name As String) As T
         Dim plugin As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("SamplePlugin.CSamplePlugin")).First(Function(p) p IsNot Nothing)

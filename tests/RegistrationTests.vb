@@ -258,6 +258,34 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
+    Public Sub AGroupNameTakenByAnotherGroupIsRefusedOnAddAndRename()
+        Dim floor2 As Action(Of FEditGroup) = Sub(f)
+                                                  f.txtRegistGroupName.Text = "Floor 2"
+                                                  f.btnOK.PerformClick()
+                                              End Sub
+        Using driver As New FormDriver()
+            driver.Then(Of RegistGroupListForm)(Sub(f)
+                                                    f.btnAppend.PerformClick()
+                                                    f.btnAppend.PerformClick()
+                                                    ' The default group, then "Floor 2" itself, renamed to "Floor 2".
+                                                    f.lstGroup.SelectedIndex = 0
+                                                    f.btnEdit.PerformClick()
+                                                    f.lstGroup.SelectedIndex = 1
+                                                    f.btnEdit.PerformClick()
+                                                    f.btnOK.PerformClick()
+                                                End Sub) _
+                .Then(floor2).Then(floor2).Then(floor2).Then(floor2)
+            RunMain(driver, Sub(main) main.RegistGroupMenu.PerformClick())
+            Assert.Equal({Res.COMMON_INPUTERROR, Res.COMMON_INPUTERROR}, driver.Messages)
+        End Using
+        Dim groups As AppOption.RegistGroup.CRegistGroupList = MainModule.MyApp.RegistGroupList
+        Assert.Equal({MainModule.MyApp.DefaultGroupName, "Floor 2"}, {groups(0).GroupName, groups(1).GroupName})
+        Assert.Equal(2, groups.Count)
+        Dim saved As String = System.IO.File.ReadAllText(MainModule.MyApp.AppContext.GetValueAsString("CoreDocumentFolder") & "\Group.xml")
+        Assert.Single(Text.RegularExpressions.Regex.Matches(saved, "Floor 2"))
+    End Sub
+
+    <Fact>
     Public Sub DuplicatesMatchOnMacOrHostAddressButNeverOnBlanks()
         Dim registered As New List(Of Bean) From {Device("127.0.0.2", MAC2)}
         Assert.True(CDeviceUtility.IsDuplicate(Device("10.0.0.1", MAC2), registered))

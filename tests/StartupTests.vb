@@ -6,11 +6,31 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.UI.AppOptionUI.AutoProtect
 Imports Res = DRADEVIO.bt.psda.Core.DeviceManager.My.Resources.Resources
 
 ''' <summary>
-''' The program's start-up chain, its command line and the first-launch password lock.
+''' A window manager (openbox) on the tests' display while a class's tests run, so that minimising
+''' a window means something; the other tests run without one, as they were written.
+''' </summary>
+Public Class WindowManagerFixture
+    Implements IDisposable
+
+    Private ReadOnly m_WindowManager As Process = Process.Start("openbox")
+
+    Public Sub New()
+        Threading.Thread.Sleep(1000)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not m_WindowManager.HasExited Then m_WindowManager.Kill()
+    End Sub
+End Class
+
+''' <summary>
+''' The program's start-up chain, its command line, the main window's state and place, and the
+''' first-launch password lock.
 ''' </summary>
 <Collection("App")>
 Public Class StartupTests
     Inherits ProgramTest
+    Implements IClassFixture(Of WindowManagerFixture)
 
     Private ReadOnly m_AutoFiles As New List(Of String)
 
@@ -75,6 +95,48 @@ Public Class StartupTests
         Assert.Equal({"k1", "k2"}, app.AutoExecSettingList(0).TargetDeviceList.Key)
         Assert.Null(app.AutoExecSettingList(1))
         Assert.Equal("two", app.AutoExecSettingList(2).pluginid)
+    End Sub
+
+    <Fact>
+    Public Sub AWindowMinimizedToTheTrayComesBackFromTheTrayMenuAndTheIcon()
+        Using driver As New FormDriver()
+            RunMain(driver, Sub(main)
+                                MainModule.MyApp.AppContext.SetValue("MinimizeToTaskTray", True)
+                                Dim click As Reflection.MethodInfo = main.GetType().GetMethod("NotifyIcon1_MouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                For Each restore As Action In {Sub() main.GotoNormalWindowMenuItem.PerformClick(),
+                                                               Sub() click.Invoke(main, {main.NotifyIcon1, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})}
+                                    main.WindowState = FormWindowState.Minimized
+                                    Assert.True(WaitFor(Function() Not main.Visible AndAlso main.NotifyIcon1.Visible))
+                                    restore()
+                                    Assert.True(WaitFor(Function() main.Visible AndAlso main.WindowState = FormWindowState.Normal AndAlso Not main.NotifyIcon1.Visible))
+                                Next
+                            End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MinimizedOnTheCommandLineStartsMinimizedAndSoInTheTray()
+        MainModule.MyApp.AppContext.SetValue("MinimizeToTaskTray", True)
+        MainModule.MyApp.SaveAppContext(MainModule.MyApp.AppContext)
+        StartWith("-ws", "Minimized")
+        Using driver As New FormDriver()
+            RunMain(driver, Sub(main) Assert.True(WaitFor(Function() main.WindowState = FormWindowState.Minimized AndAlso Not main.Visible AndAlso main.NotifyIcon1.Visible)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheNextStartOpensWhereExitLeftTheWindow()
+        Dim bounds As New Drawing.Rectangle(40, 60, 700, 500)
+        Using driver As New FormDriver()
+            RunMain(driver, Sub(main)
+                                main.Bounds = bounds
+                                WaitFor(Function() main.Bounds = bounds)
+                                main.FileExitMenu.PerformClick()
+                            End Sub)
+            ' As the program's shutdown does.
+            MainModule.MyApp.SaveAppContext(MainModule.MyApp.AppContext)
+            RunMain(driver, Sub(main) Assert.True(WaitFor(Function() main.Bounds = bounds), main.Bounds.ToString()))
+        End Using
     End Sub
 
     ''' <summary>

@@ -79,11 +79,12 @@ Public Class CSampleHooks
         Return True
     End Function
 
-    ''' <summary>The two stand-in printers as an earlier version knew them, by address only.</summary>
+    ''' <summary>The two stand-in printers as an earlier version knew them, by address only, each under its own key.</summary>
     Public Function GetOldVersionDeviceList() As List(Of Bean) Implements IDeviceImportHook.GetOldVersionDeviceList
         Dim result As New List(Of Bean)
         For Each address As String In {"127.0.0.2", "127.0.0.3"}
             Dim device As Bean = m_Template.Copy()
+            device.SetValue("Key", Guid.NewGuid().ToString("N"))
             device.SetValue("HostAddress", address)
             device.SetValue("IPv4", address)
             device.SetValue("RegistrationName", "Earlier " & address)

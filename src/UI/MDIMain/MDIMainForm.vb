@@ -544,6 +544,8 @@ Partial Public Class MDIMainForm
             ' The stored bounds are applied only when the stored top is greater than 0. A zero or
             ' negative top keeps the designer size and position.
             If (val_top > 0) Then
+                ' Mono centres a CenterScreen form after Load, over the Location set here.
+                Me.StartPosition = FormStartPosition.Manual
                 Me.Location = New Drawing.Point(val_left, val_top)
                 Me.Width = val_width
                 Me.Height = val_height
@@ -570,6 +572,11 @@ Partial Public Class MDIMainForm
         ' 機器情報一覧インポート設定からのインポート　
         updateImportHookPanel()
 
+        ' ロック管理部品
+        ' ファイルの排他制御、機器の排他制御を行う
+        ' Made before the launcher: Mono raises its Shown, which runs the auto-run files, inside Show().
+        m_DeviceLockManager = New CDeviceLockManager(MyApp.AppContext)
+
         ' 起動時の機器一覧表示
         ' デフォルト機器一覧起動
         showLauncher()
@@ -582,10 +589,6 @@ Partial Public Class MDIMainForm
             AccessLimitMenu.Enabled = False
             ShowAccessLogMenu.Enabled = False
         End If
-
-        ' ロック管理部品
-        ' ファイルの排他制御、機器の排他制御を行う
-        m_DeviceLockManager = New CDeviceLockManager(MyApp.AppContext)
 
         updateHelpMenuAccKey()
     End Sub
@@ -645,7 +648,8 @@ Partial Public Class MDIMainForm
             Case CMyApp.StartupWindowStyleEnum.Minimized
                 NotifyIcon1.Visible = False
                 Me.Visible = True
-                WindowState = FormWindowState.Minimized
+                ' Mono only stores a WindowState set in Shown; posted, it is applied.
+                BeginInvoke(New MethodInvoker(Sub() WindowState = FormWindowState.Minimized))
             Case CMyApp.StartupWindowStyleEnum.Normal
                 NotifyIcon1.Visible = False
                 Me.Visible = True
@@ -1101,7 +1105,8 @@ Partial Public Class MDIMainForm
     Private Sub MDIMainForm_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.SizeChanged
         ' This hides to the tray only when the MinimizeToTaskTray option is set. Otherwise the
         ' minimized window stays on the taskbar.
-        If WindowState = FormWindowState.Minimized Then
+        ' Mono raises this, still Minimized, while the window is shown again from the tray.
+        If WindowState = FormWindowState.Minimized AndAlso Not NotifyIcon1.Visible Then
             Dim minimizeToTaskTray As Boolean = MyApp.AppContext.GetValueAsBoolean("MinimizeToTaskTray")
             If (minimizeToTaskTray) Then
                 NotifyIcon1.Visible = True

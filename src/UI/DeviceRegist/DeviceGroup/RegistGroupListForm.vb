@@ -55,7 +55,7 @@ Public Class RegistGroupListForm
     Private Sub btnAppend_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAppend.Click
         Dim d As New FEditGroup
         d.RegistGroup = New CRegistGroup("")
-        If d.ShowDialog(Me) = DialogResult.OK Then
+        If d.ShowDialog(Me) = DialogResult.OK AndAlso Not isDuplicate(d.RegistGroup.GroupName, -1) Then
             m_GroupList.Add(d.RegistGroup.GroupName)
             updateList(m_GroupList.Count - 1)
         End If
@@ -68,11 +68,23 @@ Public Class RegistGroupListForm
         End If
         Dim d As New FEditGroup
         d.RegistGroup = m_GroupList(index)
-        If d.ShowDialog(Me) = DialogResult.OK Then
+        If d.ShowDialog(Me) = DialogResult.OK AndAlso Not isDuplicate(d.RegistGroup.GroupName, index) Then
             m_GroupList(index) = d.RegistGroup
             updateList(index)
         End If
     End Sub
+
+    ''' <summary>
+    ''' A name that another group of the list already holds is refused with a message; the group
+    ''' at ownIndex may keep its own name.
+    ''' </summary>
+    Private Function isDuplicate(ByVal groupName As String, ByVal ownIndex As Integer) As Boolean
+        If (ownIndex >= 0 AndAlso groupName.Equals(m_GroupList(ownIndex).GroupName)) OrElse Not m_GroupList.Contains(groupName) Then
+            Return False
+        End If
+        MessageBox.Show(My.Resources.COMMON_INPUTERROR, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Return True
+    End Function
 
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelete.Click
         Dim index As Integer = Me.lstGroup.SelectedIndex
