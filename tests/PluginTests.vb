@@ -106,10 +106,7 @@ Public Class PluginTests
                                 Launch(LauncherOf(main), "Front desk")
                                 main.ShowLockTableMenu.PerformClick()
                                 Dim view As EditLockView = main.MdiChildren.OfType(Of EditLockView)().Single()
-                                Dim until As Date = Date.Now.AddSeconds(5)
-                                Do While view.LockDataGrid.Rows.Count = 0 AndAlso Date.Now < until
-                                    Application.DoEvents()
-                                Loop
+                                WaitFor(Function() view.LockDataGrid.Rows.Count > 0)
                                 Assert.Equal({devices(0).GetValueAsString("Key"), "sample.functions.show"}, {view.LockDataGrid.Rows(0).Cells(1).Value, view.LockDataGrid.Rows(0).Cells(2).Value})
                                 main.RegistDeviceToolStripButton.PerformClick()
                             End Sub)
