@@ -108,7 +108,7 @@ Public Class PluginInitializer
 
         m_Plugin.SetValue("PluginInfoBeanList", plugineInfoList)
         BeanLoader.SaveWithAES(m_Plugin, m_PluginListFileName)
-
+        Return appendPluginIDList.Count > 0 OrElse updatePluginIDList.Count > 0 OrElse m_DeletedList.Count > 0
     End Function
 
 
