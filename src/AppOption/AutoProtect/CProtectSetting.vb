@@ -68,7 +68,7 @@ Public Class CProtectSetting
 
         hashInput = getHashByte(inputPassword)
         hashRegist = hashPassword
-        If hashRegist.Length <> hashInput.Length Then
+        If hashRegist Is Nothing OrElse hashRegist.Length <> hashInput.Length Then
             checkPassword = False
             Exit Function
         End If
@@ -122,6 +122,9 @@ Public Class CProtectSetting
     ''' </summary>
     Public Property Password() As String
         Get
+            If hashPassword Is Nothing Then
+                Return ""
+            End If
             Return hexDump(hashPassword)
         End Get
         Set(ByVal Value As String)
