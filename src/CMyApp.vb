@@ -731,6 +731,10 @@ Public Class CMyApp
         Try
             sLang = Convert.ToString(rk.GetValue("Lang"))
         Catch ex As Exception
+        Finally
+            If rk IsNot Nothing Then
+                rk.Close()
+            End If
         End Try
 
         Try
