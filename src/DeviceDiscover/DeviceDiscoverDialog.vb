@@ -153,8 +153,13 @@ Public Class DeviceDiscoverDialog
         Dim snmpSettingList As List(Of CSnmpSearchSetting) = CSnmpSearchSetting.ConvertSettingList(m_SettingList)
 
         m_DeviceDiscover = New CDeviceDiscover(snmpSettingList)
-        ' The list is a DropDownList of numeric strings, so the text parses as whole seconds.
-        m_DeviceDiscover.BroadcastTimeout = Convert.ToInt32(cmbTimeout.Text)
+        ' The list is a DropDownList of numeric strings, so the text parses as whole seconds; with
+        ' no item selected the Timeout property value is used.
+        Dim broadcastTimeout As Integer
+        If Not Integer.TryParse(cmbTimeout.Text, broadcastTimeout) Then
+            broadcastTimeout = m_Timeout
+        End If
+        m_DeviceDiscover.BroadcastTimeout = broadcastTimeout
 
         ' Removing before adding leaves exactly one subscription of each handler, so a device is
         ' never added twice by duplicate handlers.
@@ -815,8 +820,14 @@ Public Class DeviceDiscoverDialog
                 Exit Sub
             End If
 
-            ' The dialog reports OK only after the background pass ends without cancellation;
-            ' cancelling leaves it open with DialogResult.None.
+            If e.Error IsNot Nothing Then
+                Me.DialogResult = Windows.Forms.DialogResult.None
+                MessageBox.Show(e.Error.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
+
+            ' The dialog reports OK only after the background pass ends without cancellation or
+            ' error; cancelling or an error leaves it open with DialogResult.None.
             Me.DialogResult = Windows.Forms.DialogResult.OK
             If Me.Visible Then
                 Me.Invoke(New closeDelegate(AddressOf InvokeClose))
