@@ -210,9 +210,13 @@ Public Class SettingDialog
             Return
 
         Catch ex As Exception
+            m_ModifySysName = False
+            m_ModifyNetwork = False
+
+            CMessageBox.ShowError(My.Resources.NETWORKSETTING_FAILS)
         Finally
             ' After a successful network change Apply stays disabled, and the settings group stays
-            ' disabled after any success. An exception is swallowed with result still False, so
+            ' disabled after any success. After an exception result is still False, so
             ' the controls come back enabled.
             If result AndAlso m_ModifyNetwork Then
                 btnApplySetting.Enabled = False
@@ -446,6 +450,7 @@ Public Class SettingDialog
         If (fWriteCommunitySetting.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK) Then
             communityName = fWriteCommunitySetting.WriteCommunityName
         End If
+        fWriteCommunitySetting.Dispose()
 
 
         Return communityName
