@@ -72,7 +72,9 @@ Public Class GeneralOptionDialogPanel2
         Dim dlg As UI.AppOptionUI.AutoProtect.FAutoProtectSetting
         If Me.chkPasswordLock_Acs.Checked Then
             dlg = New AutoProtect.FAutoProtectSetting()
-            If dlg.ShowDialog(Me) = DialogResult.OK Then
+            Dim result As DialogResult = dlg.ShowDialog(Me)
+            dlg.Dispose()
+            If result = DialogResult.OK Then
                 ' Re-syncs the box from UseProtect, so it shows whatever the setup dialog stored.
                 myUpdateUI()
             Else
@@ -83,7 +85,9 @@ Public Class GeneralOptionDialogPanel2
             End If
         Else
             Dim dlgProtect = New CommonUI.FProtect()
-            If dlgProtect.ShowDialog(Me) = DialogResult.OK Then
+            Dim result As DialogResult = dlgProtect.ShowDialog(Me)
+            dlgProtect.Dispose()
+            If result = DialogResult.OK Then
                 ' Disabling is written to the application setting at once, not deferred to
                 ' UpdateData.
                 MainModule.MyApp.AutoProtectSetting.UseProtect = False
@@ -98,7 +102,9 @@ Public Class GeneralOptionDialogPanel2
 
     Private Sub btnChangeTimeout_Click(sender As Object, e As EventArgs) Handles btnChangeTimeout.Click
         Dim dlg As New UI.AppOptionUI.AutoProtect.FChangeTimeout()
-        If dlg.ShowDialog(Me) = DialogResult.OK Then
+        Dim result As DialogResult = dlg.ShowDialog(Me)
+        dlg.Dispose()
+        If result = DialogResult.OK Then
             myUpdateUI()
         End If
 
@@ -106,7 +112,9 @@ Public Class GeneralOptionDialogPanel2
 
     Private Sub bnChangePassword_Click(sender As Object, e As EventArgs) Handles bnChangePassword.Click
         Dim dlg As New UI.AppOptionUI.AutoProtect.FChangePassword()
-        If dlg.ShowDialog(Me) = DialogResult.OK Then
+        Dim result As DialogResult = dlg.ShowDialog(Me)
+        dlg.Dispose()
+        If result = DialogResult.OK Then
             myUpdateUI()
         End If
 
