@@ -170,9 +170,11 @@ Public Class GeneralOptionDialogPanel3
         End If
         ' Swaps in the order list, then rebuilds. initList clears the items, so checks are
         ' restored from m_VisibleItemList and the selection is set again.
-        Dim key As String = Me.m_SortedItemNameList(Index - 1)
-        Me.m_SortedItemNameList(Index - 1) = Me.m_SortedItemNameList(Index)
-        Me.m_SortedItemNameList(Index) = key
+        Dim prevPos As Integer = Me.m_SortedItemNameList.IndexOf(DirectCast(Me.DeviceViewOptionCheckListBox.Items(Index - 1), DeviceManager.Utility.UIUtility.CListItem).Key)
+        Dim curPos As Integer = Me.m_SortedItemNameList.IndexOf(DirectCast(Me.DeviceViewOptionCheckListBox.Items(Index), DeviceManager.Utility.UIUtility.CListItem).Key)
+        Dim key As String = Me.m_SortedItemNameList(prevPos)
+        Me.m_SortedItemNameList(prevPos) = Me.m_SortedItemNameList(curPos)
+        Me.m_SortedItemNameList(curPos) = key
         Me.DeviceViewOptionCheckListBox.BeginUpdate()
         initList()
         myUpdateUI()
@@ -189,9 +191,11 @@ Public Class GeneralOptionDialogPanel3
         If (Index = Me.DeviceViewOptionCheckListBox.Items.Count - 1) Then
             Return
         End If
-        Dim key As String = Me.m_SortedItemNameList(Index + 1)
-        Me.m_SortedItemNameList(Index + 1) = Me.m_SortedItemNameList(Index)
-        Me.m_SortedItemNameList(Index) = key
+        Dim nextPos As Integer = Me.m_SortedItemNameList.IndexOf(DirectCast(Me.DeviceViewOptionCheckListBox.Items(Index + 1), DeviceManager.Utility.UIUtility.CListItem).Key)
+        Dim curPos As Integer = Me.m_SortedItemNameList.IndexOf(DirectCast(Me.DeviceViewOptionCheckListBox.Items(Index), DeviceManager.Utility.UIUtility.CListItem).Key)
+        Dim key As String = Me.m_SortedItemNameList(nextPos)
+        Me.m_SortedItemNameList(nextPos) = Me.m_SortedItemNameList(curPos)
+        Me.m_SortedItemNameList(curPos) = key
         Me.DeviceViewOptionCheckListBox.BeginUpdate()
         initList()
         myUpdateUI()
