@@ -115,13 +115,28 @@ Public Class GeneralOptionDialogPanel4
         Return Nothing
     End Function
 
+    Private Function getOrderIndex(ByVal row As Integer) As Integer
+        Dim i As Integer
+        For i = 0 To m_OrderList.Count - 1
+            If getAction(m_OrderList.Item(i)) IsNot Nothing Then
+                If row = 0 Then
+                    Return i
+                End If
+                row -= 1
+            End If
+        Next
+        Return -1
+    End Function
+
     Private Sub btnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles btnUp.Click
         ' updateEnable keeps this button disabled at index 0 or -1, so index - 1 is in range.
         Dim index As Integer = OrderListBox.SelectedIndex
-        Dim tmp As String = m_OrderList.Item(index - 1)
-        m_OrderList.Item(index - 1) = m_OrderList.Item(index)
-        m_OrderList.Item(index) = tmp
+        Dim prevPos As Integer = getOrderIndex(index - 1)
+        Dim curPos As Integer = getOrderIndex(index)
+        Dim tmp As String = m_OrderList.Item(prevPos)
+        m_OrderList.Item(prevPos) = m_OrderList.Item(curPos)
+        m_OrderList.Item(curPos) = tmp
         OrderListBox.SuspendLayout()
         ' Rebuilding the list resets the selection, so the moved entry is selected again
         ' afterwards.
@@ -135,9 +150,11 @@ Public Class GeneralOptionDialogPanel4
         Handles btnDown.Click
         ' Disabled on the last row or -1, so index + 1 is in range.
         Dim index As Integer = OrderListBox.SelectedIndex
-        Dim tmp As String = m_OrderList.Item(index + 1)
-        m_OrderList.Item(index + 1) = m_OrderList.Item(index)
-        m_OrderList.Item(index) = tmp
+        Dim nextPos As Integer = getOrderIndex(index + 1)
+        Dim curPos As Integer = getOrderIndex(index)
+        Dim tmp As String = m_OrderList.Item(nextPos)
+        m_OrderList.Item(nextPos) = m_OrderList.Item(curPos)
+        m_OrderList.Item(curPos) = tmp
         OrderListBox.SuspendLayout()
         myUpdateUI()
         OrderListBox.SelectedIndex = index + 1
