@@ -63,7 +63,14 @@ Public Class FCommonProgress
     Private Sub executeStart()
         ' This runs on the worker thread, and the dialog closes with Yes only after TaskEnd has
         ' been called.
-        startDelegate.Invoke()
+        Try
+            startDelegate.Invoke()
+        Catch ex As System.Threading.ThreadAbortException
+            ' Abort comes from the timer or Cancel, which handle closing themselves.
+        Catch ex As Exception
+            ' A failed task still ends, so the dialog is allowed to close.
+            TaskEnd()
+        End Try
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
