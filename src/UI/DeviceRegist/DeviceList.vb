@@ -522,6 +522,7 @@ Public Class DeviceList
             dialogConfirmRegiste.AppendedDeviceList = appendedDeviceList '追加
             dialogConfirmRegiste.AppendErrorDeviceKeyList = appendErrorDeviceKeyList 'エラー
             dialogConfirmRegiste.ShowDialog(Me)
+            dialogConfirmRegiste.Dispose()
         Catch ex As Exception
         Finally
             If dialog IsNot Nothing Then
@@ -894,9 +895,8 @@ Public Class DeviceList
 
         'ForceClose時にUIが開放されているにも関わらず呼ばれていることがある模様（原因調査中）
         Try
-            ' If DoWork threw, reading e.Result throws. The catch drops it, no message is shown,
-            ' and only the progress form is ended.
-            Invoke(New showAppendFormDelegate(AddressOf showAppendForm), New Object() {e.Result})
+            ' If DoWork threw, Nothing is passed on, so showAppendForm shows the connect error.
+            Invoke(New showAppendFormDelegate(AddressOf showAppendForm), New Object() {If(e.Error Is Nothing, e.Result, Nothing)})
         Catch ex As Exception
         Finally
             If m_ProgressForm IsNot Nothing Then
@@ -1009,6 +1009,7 @@ Public Class DeviceList
             DeviceDataGridView.ResumeLayout()
             MessageBox.Show(My.Resources.MESSAGE_UPDATEHOSTADDRESS_COMPLETED, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
         End If
+        updateHostAddressDialog.Dispose()
         Try
         Catch ex As Exception
         Finally
