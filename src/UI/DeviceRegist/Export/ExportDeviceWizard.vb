@@ -230,6 +230,15 @@ Public Class ExportDeviceWizard
 
     End Sub
 
+    Private Sub ExportDeviceWizard_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Pages removed from WizardPanel are not disposed with the form, so release them all here.
+        If m_PanelList IsNot Nothing Then
+            For Each panel As UserControl In m_PanelList
+                panel.Dispose()
+            Next
+        End If
+    End Sub
+
 
 #End Region
 
