@@ -75,6 +75,8 @@ Namespace UI.DeviceRegist.Export
             Dim key As String
             Dim IsLocalFileManagement as Boolean = False
 
+            DeviceDataGridView.Rows.Clear()
+
             For Each oBean As Bean In m_RegisteredDeviceList
 
                 key = oBean.GetValueAsString("Key")
