@@ -286,8 +286,12 @@ Public Class FEditInfoPanel1
     End Sub
     Private Sub getDeviceInfo()
         Try
-            ' A run that is still busy makes the new request be dropped, not queued.
+            ' A run that is still busy makes the new request be dropped, not queued, and its
+            ' progress is closed.
             If (Me.BackgroundWorker1.IsBusy) Then
+                If (Not (progressForm Is Nothing)) Then
+                    progressForm.TaskEnd()
+                End If
                 Return
             End If
             ' The new address is passed as the worker argument and read back from e.Argument.
@@ -331,10 +335,14 @@ Public Class FEditInfoPanel1
                     Return
                 End If
 
-                ComControl.CHostAddressCheck.UpdateHostAddress(deviceBean, newAddress)
+                Dim isRetryUpdated As Boolean = ComControl.CHostAddressCheck.UpdateHostAddress(deviceBean, newAddress)
 
                 If (Me.BackgroundWorker1.CancellationPending) Then
                     e.Cancel = True
+                    Return
+                End If
+                If Not isRetryUpdated Then
+                    e.Result = Nothing
                     Return
                 End If
             End If
@@ -358,11 +366,11 @@ Public Class FEditInfoPanel1
         End If
         Dim isUserCancel As Boolean = (e.Cancelled)
         Dim device As Object
-        If (isUserCancel) Then
+        If (isUserCancel OrElse Not (e.Error Is Nothing)) Then
             device = Nothing
         Else
-            ' Reading e.Result on a cancelled run throws, so it is read only when e.Cancelled is
-            ' false.
+            ' Reading e.Result on a cancelled or failed run throws, so it is read only when the run
+            ' succeeded.
             device = e.Result
         End If
         ' 実行結果画面を表示する。
