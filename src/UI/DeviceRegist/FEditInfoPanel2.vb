@@ -67,15 +67,19 @@ Friend Class FEditInfoPanel2
         Dim device As Sdk2Snmp.Setting.CSNMPDevice = Nothing
         ' The device is queried at HostAddress, not at the address shown in txtIPv4.
         Dim ipaddress As String = m_EditInfo.GetValueAsString("HostAddress")
-        ' Any failure in the query is swallowed, so the fields keep their previous values.
+        ' A failure in the query leaves the fields at their previous values and is reported to the user.
         Try
             device = addressHelper.GetSnmpDevice(ipaddress, False)
+            If device Is Nothing Then
+                MessageBox.Show(My.Resources.STATUS_ERROR_CONNECTTOMFP, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Return
+            End If
             ' A hidden panel is not updated, and the fields stay as they were.
             If Visible = True Then
                 Invoke(New updateDeviceStatusDelegate(AddressOf updateHostAddress), device)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(My.Resources.STATUS_ERROR_CONNECTTOMFP, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
