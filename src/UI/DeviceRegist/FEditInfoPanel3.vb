@@ -47,6 +47,7 @@ Public Class FEditInfoPanel3
         If m_IsLocalFile Then
             Me.Enabled = False
         Else
+            Me.Enabled = True
             ' Reached only for non-local devices, so in local mode the boxes keep whatever they
             ' held and are never validated or saved.
             txtOpenApiPort.Text = m_OpenApi.GetValueAsString("OpenApiPort")
