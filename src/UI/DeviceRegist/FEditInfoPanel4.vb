@@ -42,6 +42,7 @@ Public Class FEditInfoPanel4
         If (m_IsLocalFile) Then
             Me.Enabled = False
         Else
+            Me.Enabled = True
             'TCP Socket
             txtTcpSocketPort.Text = m_EditInfo.GetValueAsString("TcpSocketPort")
             txtTcpSocketSslPort.Text = m_EditInfo.GetValueAsString("TcpSocketSslPort")
@@ -77,6 +78,7 @@ Public Class FEditInfoPanel4
         ' focuses the box, shows a message and returns False before anything is written.
         If newValue Is Nothing OrElse newValue.Equals("") Then
             txtTcpSocketPort.Focus()
+            m_ErrorControl = txtTcpSocketPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR_REQUIRED, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         ElseIf Not (Integer.TryParse(newValue, dummyInteger)) Then
