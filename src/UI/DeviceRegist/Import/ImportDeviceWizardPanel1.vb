@@ -88,7 +88,7 @@ Public Class ImportDeviceWizardPanel1
         DeviceDataGridView.Rows.Clear()
         For Each device As DataContainer.BeanDefine.Bean In old_AppDeviceList
             Dim isRegistered As Boolean = CUtility.IsDuplicate(device, registedDeviceList)
-            Dim selected As Boolean = isSelected(device, importedDeviceList)
+            Dim selected As Boolean = Not isRegistered AndAlso isSelected(device, importedDeviceList)
             ' The registered text takes precedence over the selected or unselected text.
             If isRegistered Then
                 rowData(0) = STATUS_REGISTERED
