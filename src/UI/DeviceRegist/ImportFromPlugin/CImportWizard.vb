@@ -48,10 +48,12 @@ Namespace UI.DeviceRegist.ImportFromPlugin
             Dim result As DialogResult = wizard.ShowDialog(parent)
             ' Cancel returns False with nothing saved; any other result goes on to import.
             If result = DialogResult.Cancel Then
+                wizard.Dispose()
                 Return False
             End If
 
             Dim importedDeviceList As List(Of Bean) = wizard.ImportedDeviceList
+            wizard.Dispose()
             importHook.NotifyRegisteredDevice(importedDeviceList)
 
             'updata list
