@@ -29,7 +29,7 @@ Namespace UI.Launcher
                     usedKeyList.Add(getAccKey(My.Resources.Resources.ResourceManager.GetString(resname)))
                 Next
                 For Each i As String In usedKeyList
-                    m_AccKeyList = m_AccKeyList.Replace(i, "")
+                    If i.Length > 0 Then m_AccKeyList = m_AccKeyList.Replace(i, "")
                 Next
             Catch ex As Exception
             End Try
