@@ -169,6 +169,7 @@ Public Class LauncherView
         Try
             Dim beanlist As List(Of Bean) = DirectCast(e.Argument, List(Of Bean))
             For Each tempbean As Bean In beanlist
+                Try
 
                 ' Reset per device so a previous device's answer is never reused when this one has
                 ' no SNMP settings.
@@ -227,22 +228,29 @@ Public Class LauncherView
 
                     Call CGetOpenApiVersion.GetOpenApiVersion(updateBean)
 
+                    SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
                     If Not Me.m_OnlineDeviceKeyList.Contains(key) Then
                         Me.m_OnlineDeviceKeyList.Add(key)
                     End If
+                    End SyncLock
 
                 Else
 
+                    SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
                     If Me.m_OnlineDeviceKeyList.Contains(key) Then
                         Me.m_OnlineDeviceKeyList.Remove(key)
                     End If
+                    End SyncLock
                 End If
 
-                ' Invoke blocks until the UI thread has handled the row. Any exception in this
-                ' loop ends the whole pass silently. The pass then counts as not cancelled, so
+                ' Invoke blocks until the UI thread has handled the row. An exception for one
+                ' device is traced and the loop goes on with the next device. The pass then counts as not cancelled, so
                 ' RunWorkerCompleted re-arms the timer.
                 Me.Invoke(New updateDeviceStatusDelegate(AddressOf updateDeviceStatus), key, isDeviceOnline, updateBean)
 
+                Catch devExp As Exception
+                    System.Diagnostics.Trace.WriteLine(devExp.ToString())
+                End Try
             Next
         Catch exp As Exception
         End Try
@@ -511,8 +519,10 @@ Public Class LauncherView
             local = deviceBean.GetValueAsBoolean("IsLocalFileManagement")
             key = deviceBean.GetValueAsString("Key")
             If local = False Then
+                SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
                 cellvalues(0) = getDeviceStatusIcon(Me.m_OnlineDeviceKeyList.Contains(key), deviceBean)
                 cellvalues(1) = getDeviceStatusMessage(Me.m_OnlineDeviceKeyList.Contains(key), deviceBean)
+                End SyncLock
             Else
                 cellvalues(0) = DeviceStatusImageList.Images(5)
                 cellvalues(1) = My.Resources.LABEL_MFP_LOCALFILE
@@ -590,7 +600,11 @@ Public Class LauncherView
             End If
 
             If local = False Then
-                If m_OnlineDeviceKeyList.Contains(key) Then
+                Dim isKeyOnline As Boolean
+                SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
+                    isKeyOnline = m_OnlineDeviceKeyList.Contains(key)
+                End SyncLock
+                If isKeyOnline Then
                     cellvalues(0) = DeviceStatusImageList.Images(0)
                     cellvalues(1) = My.Resources.LABEL_MFP_ONLINE
                 Else
