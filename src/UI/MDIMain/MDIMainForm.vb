@@ -89,6 +89,7 @@ Partial Public Class MDIMainForm
 
             importWizard.Execute(Me)
         Catch ex As Exception
+            MessageBox.Show(ex.ToString())
         Finally
             updateMainPanel()
         End Try
@@ -114,7 +115,7 @@ Partial Public Class MDIMainForm
 
                 importWizard.Execute(Me, action)
             Catch ex As Exception
-
+                MessageBox.Show(ex.ToString())
             End Try
         Finally
             updateMainPanel()
@@ -776,7 +777,7 @@ Partial Public Class MDIMainForm
             setupConfig.ShowDialog(Me)
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.ToString())
         Finally
             Cursor = Cursors.Arrow
             If setupConfig IsNot Nothing Then
@@ -1036,10 +1037,11 @@ Partial Public Class MDIMainForm
 
 
     Private Sub AccessLimitCreateMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AccessLimitCreateMenu.Click
-        Dim accessControlFileList = New DeviceRegist.AccessControl.AccessControlFileList
-        If accessControlFileList.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
-            Return
-        End If
+        Using accessControlFileList = New DeviceRegist.AccessControl.AccessControlFileList
+            If accessControlFileList.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
+                Return
+            End If
+        End Using
     End Sub
 
     Private Sub AccessLimitOpenMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AccessLimitOpenMenu.Click
@@ -1050,8 +1052,7 @@ Partial Public Class MDIMainForm
             Return
         End If
 
-        Dim accessControlFileList As DeviceRegist.AccessControl.AccessControlFileList
-        accessControlFileList = New DeviceRegist.AccessControl.AccessControlFileList
+        Using accessControlFileList As New DeviceRegist.AccessControl.AccessControlFileList
         Dim dlgRes As DialogResult = accessControlFileList.SetAccessLimitFile(file)
         ' No means the file could not be read, and Cancel means it held no device entries. Neither
         ' case opens the list.
@@ -1068,6 +1069,7 @@ Partial Public Class MDIMainForm
         If accessControlFileList.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
             Return
         End If
+        End Using
     End Sub
 
     Private Sub GeneralOptionMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GeneralOptionMenu.Click
@@ -1078,7 +1080,7 @@ Partial Public Class MDIMainForm
                 launchView.AbortOnlineCheck()
             End If
         Next
-        Dim setupConfig As New DeviceManager.UI.AppOptionUI.GeneralOptionDialog
+        Dim setupConfig As DeviceManager.UI.AppOptionUI.GeneralOptionDialog = Nothing
         Try
             setupConfig = New DeviceManager.UI.AppOptionUI.GeneralOptionDialog
 
@@ -1090,7 +1092,7 @@ Partial Public Class MDIMainForm
             OnChangeProtectSetting()
             MyApp.NotifyChangeAppContext()
         Catch ex As Exception
-
+            MessageBox.Show(ex.ToString())
         Finally
             If setupConfig IsNot Nothing Then
                 setupConfig.Dispose()
