@@ -241,6 +241,7 @@ Public Class NetworkSetupDialog
             ' On failure the dialog is never shown, and Finally still removes the route.
             If Not getCurrentSysName(device) Then
                 CMessageBox.ShowError(My.Resources.NETWORKSETTING_FAILS)
+                settingDialog.Dispose()
                 settingDialog = Nothing
                 Cursor.Current = System.Windows.Forms.Cursors.Default
 
@@ -308,6 +309,8 @@ Public Class NetworkSetupDialog
             'データグリッドの一行選択り設定して、選択行Cellは水色で表示する
             selectedRow.Selected = True
         Catch ex As Exception
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            CMessageBox.ShowError(ex.Message)
         Finally
             ' Finally runs on every path out of the Try, including the early Exit Sub after a
             ' failed read. The dialog is disposed and the route added above is removed.
@@ -546,7 +549,12 @@ Public Class NetworkSetupDialog
         m_DeviceDiscover = New CDeviceDiscover(searchSettings)
 
         '3.Set timeout value
-        m_DeviceDiscover.BroadcastTimeout = Convert.ToInt32(cmbTimeout.Text)
+        Dim timeoutValue As Integer
+        ' An empty or non-numeric entry falls back to 10, as in updateTimeout.
+        If Not Integer.TryParse(cmbTimeout.Text, timeoutValue) Then
+            timeoutValue = 10
+        End If
+        m_DeviceDiscover.BroadcastTimeout = timeoutValue
         ' Remove before Add keeps exactly one subscription per handler.
         RemoveHandler m_DeviceDiscover.OnDeviceDiscover, AddressOf onDeviceDiscovered
         AddHandler m_DeviceDiscover.OnDeviceDiscover, AddressOf onDeviceDiscovered
@@ -576,14 +584,15 @@ Public Class NetworkSetupDialog
                 End If
             End If
         Catch ex As Exception
-
+            cancelFlg = True
+            CMessageBox.ShowError(ex.Message)
         Finally
             If m_ProgressForm IsNot Nothing Then
                 m_ProgressForm.Dispose()
             End If
             m_ProgressForm = Nothing
 
-            ' The empty-result message is shown only when the search was not cancelled.
+            ' The empty-result message is shown only when the search was not cancelled or failed.
             If (m_DiscoveredDeviceList.Count = 0) AndAlso Not cancelFlg Then
                 MessageBox.Show(My.Resources.ResourceManager.GetString("MESSAGE_WARNING_SEARCHRESULTZERO"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
