@@ -241,8 +241,12 @@ Public Class SettingDialogEx
                     '登録済みキーが設定されている場合、
                     '機器一覧を更新
                     If Me.m_RegisteredKey IsNot Nothing AndAlso m_RegisteredKey.Length <> 0 Then
-                        Call updateDeviceList(Me.m_RegisteredKey)
-                        CMessageBox.ShowConfirm(My.Resources.NETWORKSETTING_WARNING_UPDATE)
+                        Try
+                            Call updateDeviceList(Me.m_RegisteredKey)
+                            CMessageBox.ShowConfirm(My.Resources.NETWORKSETTING_WARNING_UPDATE)
+                        Catch ex As Exception
+                            CMessageBox.ShowError(ex.Message)
+                        End Try
                     End If
                 End If
             Else
@@ -256,6 +260,10 @@ Public Class SettingDialogEx
                 m_NextFocusControl = q.GetControl(m_LastSettingItem)
             End If
         Catch ex As Exception
+            If ret Then
+                ret = False
+                CMessageBox.ShowError(getErrorMessage())
+            End If
         Finally
             If ret AndAlso m_ModifyNetwork Then
                 btnApplySetting.Enabled = False
@@ -326,7 +334,7 @@ Public Class SettingDialogEx
         Try
             Dim deviceBean As Bean
             ' Only the first entry whose Key matches is updated. The list is saved even when
-            ' nothing matched, and any error is swallowed.
+            ' nothing matched, and any error is passed to the caller.
             For Each deviceBean In MyApp.DeviceList
                 If deviceBean.GetValueAsString("Key").Equals(key) Then
                     ' Stored addresses are overwritten only for statically configured families.
@@ -368,7 +376,7 @@ Public Class SettingDialogEx
             '機器一覧を保存する
             MyApp.SaveDeviceList()
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
     ''' <summary>
@@ -475,6 +483,7 @@ Public Class SettingDialogEx
         If d.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
             ret = d.WriteCommunityName
         End If
+        d.Dispose()
         Return ret
     End Function
 
