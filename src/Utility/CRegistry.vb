@@ -35,9 +35,12 @@ Namespace Utility
             key = myRegistry.OpenSubKey(myRegistryKey)
             If key Is Nothing Then
                 key = myRegistry.CreateSubKey(myRegistryKey)
+                key.Close()
                 Return Nothing
             Else
-                Return key.GetValue(sItem)
+                Dim result As Object = key.GetValue(sItem)
+                key.Close()
+                Return result
             End If
         End Function
 
@@ -46,6 +49,7 @@ Namespace Utility
             ' always has a writable handle.
             key = myRegistry.CreateSubKey(myRegistryKey)
             key.SetValue(sItem, value)
+            key.Close()
         End Sub
 
         Public Sub DeleteValue(ByVal sItem As String)
@@ -62,14 +66,19 @@ Namespace Utility
         Public Sub DeleteSubKey(ByVal sSubKey As String)
             ' The path is relative to REDISTRY_DIR, not to this instance's subkey.
             ' RegistryKey.DeleteSubKey throws if the target still has subkeys of its own.
-            If myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey) IsNot Nothing Then
+            Dim existing As RegistryKey = myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey)
+            If existing IsNot Nothing Then
+                existing.Close()
                 myRegistry.DeleteSubKey(REDISTRY_DIR & "\" & sSubKey)
             End If
         End Sub
 
         Public Sub CreateSubKey(ByVal sSubKey As String)
-            If myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey) Is Nothing Then
-                myRegistry.CreateSubKey(REDISTRY_DIR & "\" & sSubKey)
+            Dim existing As RegistryKey = myRegistry.OpenSubKey(REDISTRY_DIR & "\" & sSubKey)
+            If existing Is Nothing Then
+                myRegistry.CreateSubKey(REDISTRY_DIR & "\" & sSubKey).Close()
+            Else
+                existing.Close()
             End If
         End Sub
 
