@@ -229,16 +229,13 @@ Namespace Utility
         ''' </history>
         ''' ------------------------------------------------------------------------
         Public Shared Function WakeupWindow(ByVal _ClassName As String) As Boolean
-            ' Looks up the taskbar (Shell_TrayWnd) and then its notification-area child
-            ' (TrayNotifyWnd). The window raised is that child.
+            ' Looks up the top-level window whose class is _ClassName. The window raised is that
+            ' window.
             Dim hWnd As IntPtr
-            Dim Tray As IntPtr
 
-            ' Returns IntPtr.Zero when no window has this class. The zero value is then passed as
-            ' the parent below.
-            Tray = FindWindow("Shell_TrayWnd", Nothing)
-            hWnd = FindWindowEx(Tray, 0, "TrayNotifyWnd", Nothing)
-            ' A zero handle means the child was not found. In that case no window is touched and
+            ' FindWindow returns IntPtr.Zero when no window has the given class.
+            hWnd = FindWindow(_ClassName, Nothing)
+            ' A zero handle means the window was not found. In that case no window is touched and
             ' False is returned.
             If hWnd <> IntPtr.Zero Then
                 If IsIconic(hWnd) Then
