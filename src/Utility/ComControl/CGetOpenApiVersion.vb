@@ -26,7 +26,7 @@ Namespace Utility.ComControl
 
             ' A URI ending in "OpenAPI-1-0" is taken as version 1.0 without querying the device.
             ' SslOn then follows only whether the URI starts with "https".
-            If uri.Trim.EndsWith("OpenAPI-1-0") Then
+            If uri IsNot Nothing AndAlso uri.Trim.EndsWith("OpenAPI-1-0") Then
                 openapi.SetValue("OpenApiVersionList", "1.0")
                 If uri.StartsWith("https") Then
                     openapi.SetValue("SslOn", True)
