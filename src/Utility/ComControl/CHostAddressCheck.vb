@@ -13,7 +13,7 @@ Namespace Utility.ComControl
         Private Const PINGER_TIMEOUT As Integer = 500
 
         Public Shared Function UpdateHostAddress(ByVal target As Bean, ByVal address As String) As Boolean
-            Dim ping As Ping = New System.Net.NetworkInformation.Ping
+            Using ping As Ping = New System.Net.NetworkInformation.Ping
 
             ' Null, empty or whitespace-only addresses are rejected without sending a ping.
             If address IsNot Nothing AndAlso Not "".Equals(address.Trim) Then
@@ -31,6 +31,7 @@ Namespace Utility.ComControl
                     Return False
                 End Try
             End If
+            End Using
 
             Return False
         End Function
@@ -40,7 +41,7 @@ Namespace Utility.ComControl
         ''' outAddress is untouched on failure.
         ''' </summary>
         Public Shared Function UpdateHostAddress(ByRef outAddress As String, ByVal address As String) As Boolean
-            Dim ping As Ping = New System.Net.NetworkInformation.Ping
+            Using ping As Ping = New System.Net.NetworkInformation.Ping
 
             If address IsNot Nothing AndAlso Not "".Equals(address.Trim) Then
                 Try
@@ -55,6 +56,7 @@ Namespace Utility.ComControl
                     Return False
                 End Try
             End If
+            End Using
 
             Return False
         End Function
