@@ -222,7 +222,7 @@ Namespace Utility.DataConvert
         Return
       End If
       temp = temp(2).Split(New Char() {CChar("/")})
-      If 2 <> temp.Length Then
+      If temp.Length < 2 Then
         Return
       End If
 
