@@ -49,6 +49,7 @@ Namespace Utility.OldVersion.Crypto
                 csEncrypt.Close()
                 csEncrypt.Clear()
             Catch ex As Exception
+                Throw
 
             Finally
                 Try
@@ -121,6 +122,7 @@ Namespace Utility.OldVersion.Crypto
                 csEncrypt.Clear()
                 csEncrypt = Nothing
             Catch ex As Exception
+                Throw
 
             Finally
                 Try
@@ -206,7 +208,6 @@ Namespace Utility.OldVersion.Crypto
             Dim fsCrypt As FileStream = New FileStream(inName, FileMode.Open, FileAccess.Read)
             Dim rijnAlg As SymmetricAlgorithm = New RijndaelManaged
             Dim csDecrypt As CryptoStream = Nothing
-            Dim stwWrite As StreamWriter = Nothing
             Try
                 'キー適用
                 ResizeKey(rijnKey, rijnAlg.Key.Length)
@@ -214,14 +215,18 @@ Namespace Utility.OldVersion.Crypto
                 csDecrypt = New CryptoStream(fsCrypt, _
                                              rijnAlg.CreateDecryptor(rijnKey, rijnIV), _
                                              CryptoStreamMode.Read)
-                stwWrite = New StreamWriter(outStream)
-                stwWrite.Write(New StreamReader(csDecrypt).ReadToEnd)
-                stwWrite.Flush()
+                Dim bBuf(1023) As Byte
+                Dim nRead As Integer = csDecrypt.Read(bBuf, 0, bBuf.Length)
+                While nRead > 0
+                    outStream.Write(bBuf, 0, nRead)
+                    nRead = csDecrypt.Read(bBuf, 0, bBuf.Length)
+                End While
                 csDecrypt.Close()
                 csDecrypt.Clear()
                 csDecrypt = Nothing
                 outStream.Position = 0
             Catch ex As Exception
+                Throw
             Finally
                 Try
                     If rijnAlg Is Nothing = False Then
