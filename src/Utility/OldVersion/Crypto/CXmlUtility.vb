@@ -81,6 +81,8 @@ Namespace Utility.OldVersion.Crypto
                 xtw = New XmlTextWriter(fs, System.Text.Encoding.UTF8)
                 'シリアライズ実施
                 serializer.Serialize(xtw, _target)
+                xtw.Close()
+                xtw = Nothing
                 Return True
             Catch ex As Exception
                 '例外発生
@@ -148,7 +150,7 @@ Namespace Utility.OldVersion.Crypto
                 'シリアライザ取得
                 serializer = GetSerializer(_target.GetType())
                 'ファイルオープン
-                stream = New FileStream(_FileName, FileMode.Open)
+                stream = New FileStream(_FileName, FileMode.Open, FileAccess.Read)
                 'デシリアライズ実施
                 _target = serializer.Deserialize(stream)
                 stream.Close()
