@@ -24,8 +24,8 @@ Namespace Utility.Routing
 
             'ローカル端末の情報を格納する Indexをキーとする
             Dim LocalNicInfo As SortedList = New SortedList()
-            Dim objWMIService As ManagementObjectSearcher
-            Dim objItems As ManagementObjectCollection
+            Dim objWMIService As ManagementObjectSearcher = Nothing
+            Dim objItems As ManagementObjectCollection = Nothing
             Dim objItem As ManagementObject
             Try
                 ' The query itself excludes entries without a MAC address.
@@ -86,6 +86,9 @@ Namespace Utility.Routing
                 End If
             Catch ex As Exception
                 Return ""
+            Finally
+                If objItems IsNot Nothing Then objItems.Dispose()
+                If objWMIService IsNot Nothing Then objWMIService.Dispose()
             End Try
         End Function
 
