@@ -86,10 +86,13 @@ Namespace Utility.UIUtility
         ''' <remarks></remarks>
         Public Shared Function IsIPV6(ByVal source As String) As Boolean
             Try
-                ' For a literal address, no lookup is made. A host name is resolved through DNS,
-                ' which can block, and returns True when the first address found is IPv6. Only
-                ' that first address is checked.
-                Dim addresses As IPAddress() = Dns.GetHostAddresses(source)
+                ' Only a literal address is accepted, and no lookup is made. A host name
+                ' returns False.
+                Dim parsedAddress As IPAddress = Nothing
+                Dim addresses As IPAddress() = Nothing
+                If IPAddress.TryParse(source, parsedAddress) Then
+                    addresses = New IPAddress() {parsedAddress}
+                End If
                 If addresses Is Nothing OrElse addresses.Length = 0 Then
                     Return False
                 Else
