@@ -38,6 +38,23 @@ Namespace Utility.UIUtility
 #Region "フォント"
 
 		Public Shared defaultFont As Font
+
+		' 既定のFontから作成したスタイル別Font(画面間で共有する)
+		Private Shared styledFonts As New Dictionary(Of FontStyle, Font)
+		Private Shared styledFontBase As Font
+
+		Private Shared Function getStyledFont(ByVal style As FontStyle) As Font
+			If styledFontBase IsNot defaultFont Then
+				styledFonts.Clear()
+				styledFontBase = defaultFont
+			End If
+			Dim result As Font = Nothing
+			If Not styledFonts.TryGetValue(style, result) Then
+				result = New System.Drawing.Font(defaultFont, style)
+				styledFonts.Add(style, result)
+			End If
+			Return result
+		End Function
 #End Region
 
 		' 静的コンストラクタ
@@ -201,7 +218,7 @@ Namespace Utility.UIUtility
 				' Family and size come from defaultFont, while bold or italic is kept. A Bold
 				' label at 12pt becomes the default family and size in Bold.
 				oldStyle = target.Font.Style
-				target.Font = New System.Drawing.Font(defaultFont, oldStyle)
+				target.Font = getStyledFont(oldStyle)
 				InitFont(target.Controls)
 			Next
 		End Sub
