@@ -54,6 +54,7 @@ Public NotInheritable Class VersionInfomation
         dlg.Location = New Point(Me.Left + 15, Me.Top + 15)
         ' Passing Me makes this form the owner, so the list stays above it while modal.
         dlg.ShowDialog(Me)
+        dlg.Dispose()
     End Sub
 #End Region
 
