@@ -320,7 +320,7 @@ Namespace plugin
 				If m_Action Is Nothing Then Return True
 				Return m_Action.ConfirmQuit()
 			Catch ex As Exception
-				'NOP
+				Return True
 			End Try
 		End Function
 
@@ -439,9 +439,9 @@ Namespace plugin
 		Private Delegate Sub DeviceInfoEditLockDelegate(ByVal sender As Object, ByVal e As EditLockEventArgs)
 		Private Sub OnDeviceInfoChanged(ByVal sender As Object, ByVal e As DeviceInfoChangedEventArgs)
 			If m_MainForm.InvokeRequired Then
-				' BeginInvoke does not wait. A plugin raising this from another thread returns
-				' before e.Result is set.
-				m_MainForm.BeginInvoke(New DeviceInfoChangedDelegate(AddressOf Me.callDeviceInfoChanged), sender, e)
+				' Invoke waits, so a plugin raising this from another thread returns after
+				' e.Result is set.
+				m_MainForm.Invoke(New DeviceInfoChangedDelegate(AddressOf Me.callDeviceInfoChanged), sender, e)
 			Else
 				callDeviceInfoChanged(sender, e)
 			End If
