@@ -62,6 +62,7 @@ Namespace plugin.loader
 			' Culture updates run before the back-links below are set.
 			sUpdater.Update(xml)
 
+			If Not xml.ExtensionList Is Nothing Then
 			For Each ext As proxyclass.CExtension In xml.ExtensionList
 				ext.ParentPlugin = xml
 				If Not ext.action Is Nothing Then
@@ -80,6 +81,7 @@ Namespace plugin.loader
 				End If
 
 			Next
+			End If
 
 			Return xml
 
