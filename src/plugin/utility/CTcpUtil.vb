@@ -18,14 +18,14 @@ Namespace plugin.utility
         ''' </summary>
         Public Function GetLocalGatewayAndSubnet() As String
             ' return custom object
-            Dim Nic As ManagementObject
+            Dim Nic As ManagementObject = Nothing
             ' NICs is keyed by the WMI Index, so the adapter that is kept is the one with the
             ' lowest Index. A duplicate key would throw on Add and end in the Catch, which returns
             ' "".
             Dim NICS As New SortedList
+            Dim searcher As ManagementObjectSearcher = Nothing
+            Dim Queryf As ManagementObjectCollection = Nothing
             Try
-                Dim searcher As ManagementObjectSearcher
-                Dim Queryf As ManagementObjectCollection
                 Dim enabled As Boolean
                 Dim ipindex As Integer
                 Dim nicInfo As CNicInfo
@@ -59,6 +59,7 @@ Namespace plugin.utility
                         If subnetDatas IsNot Nothing AndAlso subnetDatas.Length > 0 Then subIpaddress = subnetDatas(0)
 
 
+                        MyIpAddress = ""
                         ipDatas = CType(Nic("IPAddress"), String())
                         If ipDatas IsNot Nothing AndAlso ipDatas.Length > 0 Then MyIpAddress = ipDatas(0)
 
@@ -67,6 +68,7 @@ Namespace plugin.utility
                             NICS.Add(ipindex, nicInfo)
                         End If
                     End If
+                    Nic.Dispose()
                 Next
                 ' The public fields are overwritten from the chosen adapter, and its MAC address
                 ' is returned. "" means that no adapter qualified.
@@ -87,6 +89,9 @@ Namespace plugin.utility
                 ' set in the loop before the failure.
                 Return ""
             Finally
+                If Nic IsNot Nothing Then Nic.Dispose()
+                If Queryf IsNot Nothing Then Queryf.Dispose()
+                If searcher IsNot Nothing Then searcher.Dispose()
             End Try
 
         End Function
