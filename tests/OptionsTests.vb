@@ -30,6 +30,8 @@ Public Class OptionsTests
     Public Sub GeneralPageSetsTheTrayAndTheOnlineCheck()
         Using driver As New FormDriver()
             driver.Then(Of GeneralOptionDialog)(Sub(f)
+                                                    ' The lock page, seen with no password set, is passed by.
+                                                    Page(Of GeneralOptionDialogPanel2)(f, 1)
                                                     Dim general = Page(Of GeneralOptionDialogPanel1)(f, 0)
                                                     general.ShowOnlyTaskTrayCheckBox.Checked = True
                                                     general.UpdateDeviceListCheckBox.Checked = False
@@ -137,6 +139,26 @@ Public Class OptionsTests
         Assert.Equal(columns.Split(";"c)(1), MainModule.MyApp.AppContext.GetValueAsString("DeviceViewColNameList"))
         MainModule.MyApp.InitMyApplication()
         Assert.False(MainModule.MyApp.AppContext.GetValueAsBoolean("MinimizeToTaskTray"))
+    End Sub
+
+    <Fact>
+    Public Sub DisplayPageMovesColumnsPastAStoredKeyItDoesNotList()
+        Dim columns As String = MainModule.MyApp.AppContext.GetValueAsString("DeviceViewColNameList")
+        Using driver As New FormDriver()
+            driver.Then(Of GeneralOptionDialog)(Sub(f)
+                                                    Dim display = Page(Of GeneralOptionDialogPanel3)(f, 2)
+                                                    display.DeviceViewOptionCheckListBox.SelectedIndex = 1
+                                                    display.btnUp.PerformClick()
+                                                    f.btnOK.PerformClick()
+                                                End Sub)
+            RunMain(driver, Sub(main)
+                                ' The stored order holds a column that no longer exists.
+                                MainModule.MyApp.AppContext.SetValue("DeviceViewColNameListAll", "Gone;" & columns)
+                                main.GeneralOptionMenu.PerformClick()
+                            End Sub)
+        End Using
+        Dim keys As String() = columns.Split(";"c)
+        Assert.Equal(String.Join(";", {keys(1), keys(0)}.Concat(keys.Skip(2))), MainModule.MyApp.AppContext.GetValueAsString("DeviceViewColNameListAll"))
     End Sub
 
     Private Shared Function Decrypt(ByVal password As String) As Action(Of FInputDecryptPassword)
