@@ -116,10 +116,10 @@ Public Class FCommonProgress
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        '7735: [Comet2] [DPM_104_EPMIG] User still able to click cancel Cancel button when waiting for setting process
+        'Keeps Cancel from being clicked again while the setting process is waited for
         Me.btnCancel.Enabled = False
 
-        '7720:[Comet2] DPM_EPMIG_104: Block Cancel button from user while abort the process
+        'Block Cancel button from user while abort the process
         Try
             ' The button is disabled first so a second click cannot start another abort while the
             ' UI thread sleeps.

@@ -269,13 +269,12 @@ Public Class DeviceList
                     ' devices with IsLocalFileManagement set. The group name applies to every
                     ' selected device.
                     If bSetPassword = True Then
-                        'v4.1 FES1 #195_E0028 2つMFPのadministrator passwordを一緒に設定する機能
+                        '2つMFPのadministrator passwordを一緒に設定する機能
                         If deviceBean.GetValueAsBoolean("IsLocalFileManagement") <> True Then
                             If deviceBean.GetValueAsBoolean("IsLocalFileManagement") <> True Then
                                 deviceBean.SetValue("IsAdminPasswordSaved", isAdminPasswordSaved)
                                 deviceBean.SetValue("AdministratorPassword", adminPassword)
                             End If
-                            'v4.1 FES1 #195_E0028 2つMFPのadministrator passwordを一緒に設定する機能
                         End If
                     End If
                     If isGroupNameSaved Then
@@ -868,9 +867,7 @@ Public Class DeviceList
                 e.Cancel = True
                 Exit Sub
             End If
-            ''v2.2▼
             CSnmpDeviceConverter.UpdateRegistrationName(m_NewDeviceInfo)
-            ''v2.2▲
             e.Result = m_NewDeviceInfo
         Else
             e.Result = Nothing
@@ -916,9 +913,7 @@ Public Class DeviceList
         ' DeviceRegistAddressOrder sets the order in which address fields are tried for each
         ' match; for example, "A;B" tries A, then B.
         initSettingManager()
-        'v4.1 Maintenance FE01 #56_Q0011 Desktop Next R5.0 The order in which IP address should be checked.
         m_AddressNameList = MyApp.AppContext.GetValueAsString("DeviceRegistAddressOrder").Split(";"c)
-        'v4.1 Maintenance FE01 #56_Q0011 Desktop Next R5.0 The order in which IP address should be checked.
         m_TemporaryDeviceBean = MyApp.GetNewDevice
         ' With no discovery range there is nothing to search, so the user is warned and nothing
         ' starts.
@@ -955,7 +950,6 @@ Public Class DeviceList
         m_SettingList = m_SnmpSettingManager.SettingList
         Dim settingList As List(Of CSnmpSearchSetting) = CSnmpSearchSetting.ConvertSettingList(m_SettingList)
         m_DeviceDiscover = New CDeviceDiscover(settingList)
-        'Added on 20180823 for #84
         m_DeviceDiscover.BroadcastTimeout = TIME_OUT
         ' Removing before adding leaves exactly one subscription to onDeviceDiscovered.
         RemoveHandler m_DeviceDiscover.OnDeviceDiscover, AddressOf onDeviceDiscovered
@@ -1048,11 +1042,9 @@ Public Class DeviceList
             If m_TargetDeviceDefine.isTargetSysOid(snmpDevice.SysOID) = False Then
                 Exit Sub
             End If
-            'Added on 20180823 for #84
             If snmpDevice.SysDescription Is Nothing OrElse "".Equals(snmpDevice.SysDescription) Then
                 Exit Sub
             End If
-            'Added on 20180823 for #84
             Dim macAddress As String = snmpDevice.MacAddress
             For Each target As Bean In m_DeviceList
                 Dim beanMacAddress As String = target.GetValueAsString("MacAddress")
@@ -1061,7 +1053,6 @@ Public Class DeviceList
                     Dim newDevice As Bean = m_TemporaryDeviceBean.Copy
                     CSnmpDeviceConverter.SnmpToBean(snmpDevice, newDevice)
                     'HostAddress check
-                    'v4.1 Maintenance FE01 #56_Q0011 Desktop Next R5.0 The order in which IP address should be checked.
                     Dim hostAddress As String = Nothing
                     ' Address fields are tried in the configured order. The first non-empty one
                     ' that CHostAddressCheck.UpdateHostAddress accepts ends the loop; if none is
@@ -1110,9 +1101,7 @@ Public Class DeviceList
     ''' Two Beans count as having the same address only when all six fields agree under isSameValue.
     ''' </summary>
     Private Shared Function isSameAddress(ByVal target1 As Bean, ByVal target2 As Bean) As Boolean
-        'v4.1 Maintenance FE01 #56_Q0011 Desktop Next R5.0 The order in which IP address should be checked.
         Dim addressName() As String = New String() {"HostAddress", "IPv6Global", "IPv6Local", "IPv4", "DnsHostName", "SmbHostName"}
-        'v4.1 Maintenance FE01 #56_Q0011 Desktop Next R5.0 The order in which IP address should be checked.
         Dim value1, value2, name As String
         'Address
         For Each name In addressName
@@ -1131,9 +1120,7 @@ Public Class DeviceList
     ''' <param name="target"></param>
     ''' <remarks></remarks>
     Private Shared Sub updateHostAddress(ByVal source As Bean, ByVal target As Bean)
-        'v4.1 Maintenance FE01 #56_Q0011 Desktop Next R5.0 The order in which IP address should be checked.
         Dim addressName() As String = New String() {"HostAddress", "IPv6Global", "IPv6Local", "IPv4", "DnsHostName", "SmbHostName"}
-        'v4.1 Maintenance FE01 #56_Q0011 Desktop Next R5.0 The order in which IP address should be checked.
         Dim name As String
         ' Every field is overwritten, so a field that is empty in the discovered Bean becomes
         ' empty in the registered one too.

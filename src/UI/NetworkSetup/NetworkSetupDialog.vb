@@ -264,14 +264,14 @@ Public Class NetworkSetupDialog
             If settingDialog.ModifyNetwork Then
                 ' Flags the discovered entry in the hash as changed.
                 getDevice(key).SetValue("Visible", False)
-                '#1220 Change management and display information from printer
+                'Change management and display information from printer
                 If Not settingDialog.DeviceManagementInfo.GetValueAsBoolean("IPv4AutoConfig") Then
                     Dim registerdKey As String = Convert.ToString(Me.m_RegisteredDeviceLink(key))
                     For Each registeredDevice As Bean In MainModule.MyApp.DeviceList
                         If registerdKey.Equals(registeredDevice.GetValueAsString("Key")) Then
                             Dim ipData As String = settingDialog.DeviceManagementInfo.GetValueAsString("IPv4")
                             registeredDevice.SetValue("IPv4", ipData)
-                            '#1123 "Use SysName instead of IP address" is applied after changing IP address if HostAddress is IPadress
+                            '"Use SysName instead of IP address" is applied after changing IP address if HostAddress is IPadress
                             Dim currentHostAddress As String = registeredDevice.GetValueAsString("HostAddress")
                             Dim address As IPAddress = Nothing
                             ' HostAddress follows the new IP only when it was itself an IPv4
@@ -290,7 +290,6 @@ Public Class NetworkSetupDialog
                 Else
                     MessageBox.Show(My.Resources.MESSAGE_RECOMMEND_UPDATEHOSTADDRESS, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
-                '#15363 change regist name by sysname
             End If
 
             ' The new sysName is written to the copy and to the grid's sysName column.
@@ -656,7 +655,7 @@ Public Class NetworkSetupDialog
         End If
         'SysOidが存在する場合
         If deviceData.SysDescription IsNot Nothing Then
-            '#15273 Changed to only eliminate the empty string of SysDescription
+            'Only an empty SysDescription is left out
             If "".Equals(deviceData.SysDescription) Then
                 Exit Sub
             End If
@@ -804,7 +803,7 @@ Public Class NetworkSetupDialog
         '2.実行
 
         'call updateHostAddresss
-        '#1315Top-preference rule changes to HostAddress
+        'Top-preference rule changes to HostAddress
         For Each deviceBean As Bean In m_AppendedDeviceList
 
             If BackgroundWorker1.CancellationPending Then
