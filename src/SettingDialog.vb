@@ -400,7 +400,7 @@ Public Class SettingDialog
         Me.Close()
     End Sub
 
-    Private Sub FNetworkSetting_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub SettingDialog_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
 
         CCommonUI.InitFormCommonUi(Me, Me.ToolTip1)
 

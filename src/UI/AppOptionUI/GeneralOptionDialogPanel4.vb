@@ -27,7 +27,7 @@ Public Class GeneralOptionDialogPanel4
 
     End Sub
 
-    Private Sub GeneralOptionDialogPanel3_Load(ByVal sender As System.Object, _
+    Private Sub GeneralOptionDialogPanel4_Load(ByVal sender As System.Object, _
                                                ByVal e As System.EventArgs) _
                                                Handles MyBase.Load
         Call CCommonUI.InitFormCommonUi(Me, ToolTip1)
@@ -162,12 +162,12 @@ Public Class GeneralOptionDialogPanel4
         updateEnable()
     End Sub
 
-    Private Sub DeviceViewOptionCheckListBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+    Private Sub OrderListBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
         Handles OrderListBox.KeyUp
         updateEnable()
     End Sub
 
-    Private Sub DeviceViewOptionCheckListBox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
+    Private Sub OrderListBox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) _
         Handles OrderListBox.MouseUp
         updateEnable()
     End Sub

@@ -23,14 +23,14 @@ Public Class FProtect
 
     End Sub
 
-    Private Sub FUnLock_KeyDown(ByVal sender As Object, _
+    Private Sub FProtect_KeyDown(ByVal sender As Object, _
                 ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.Alt AndAlso e.KeyCode = Keys.F4 Then
             e.Handled = True
         End If
     End Sub
 
-    Private Sub FUnLock_Closing(sender As Object, _
+    Private Sub FProtect_Closing(sender As Object, _
                          e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' Every close attempt is cancelled here until the password has matched. This covers the OK
         ' button's own DialogResult after a wrong entry and Escape, because CancelButton is also

@@ -27,7 +27,7 @@ Public Class FEditInfoPanel1
     Private m_NewAddress As String
     Private m_SnmpSettingForUpdateAddress As CSnmpSettingCollection
 
-    Private Sub FEditInfoPanel_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FEditInfoPanel1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' 共通的な初期化（フォント、ToolTip等）
         CCommonUI.InitFormCommonUi(Me, ToolTip1)
         ' Sectionの初期化

@@ -8,7 +8,7 @@ Friend Class FEditInfoPanel2
 
     Private m_EditInfo As DataContainer.BeanDefine.Bean
 
-    Private Sub FEditInfoPanel_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+    Private Sub FEditInfoPanel2_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         DeviceManager.Utility.UIUtility.CCommonUI.InitFormCommonUi(Me, Me.ToolTip1)
         updateToGui()
     End Sub

@@ -19,7 +19,7 @@ Public Class FEditInfoPanel3
     Private m_ErrorMessage As String '保存時に利用するエラーメッセージ
 #End Region
 
-    Private Sub FEditInfoPanel1_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FEditInfoPanel3_Load(sender As Object, e As EventArgs) Handles Me.Load
         '共通化されたUI設定
         Call CCommonUI.InitFormCommonUi(Me, ToolTip1)
 

@@ -16,7 +16,7 @@ Public Class FEditInfoPanel4
     ''' <summary>
     '''Private kezdőértékek definiálása
     ''' </summary>
-    Private Sub FEditInfoPanel1_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub FEditInfoPanel4_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         DRADEVIO.bt.psda.Core.DeviceManager.Utility.UIUtility.CCommonUI.InitFormCommonUi(Me, ToolTip1)
         DRADEVIO.bt.psda.Core.DeviceManager.Utility.UIUtility.CCommonUI.InitLabel(New Control() {lblTcpSocketPort, lblTcpSocketPortSSL}, _
                                                                 New Control() {lblTcpSocketPort, lblTcpSocketPortSSL})

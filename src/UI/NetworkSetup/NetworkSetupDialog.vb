@@ -82,7 +82,7 @@ Public Class NetworkSetupDialog
         InitializeComponent()
     End Sub
 
-    Private Sub DeviceList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub NetworkSetupDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         CCommonUI.InitFormCommonUi(Me, Me.ToolTip1)
         CCommonUI.InitLabel(New System.Windows.Forms.Control() {lblDeviceList, lblTimeout}, Nothing)
         '３．コンテキストメニュー変更
@@ -172,7 +172,7 @@ Public Class NetworkSetupDialog
 
     End Sub
 
-    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
+    Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         ' The timeout is stored as the combo text and read back as an integer on the next load.
         MainModule.MyApp.AppContext.SetValue("SnmpSearchTimeout", cmbTimeout.Text)
         Me.Close()
@@ -182,7 +182,7 @@ Public Class NetworkSetupDialog
     ''' Searches on first display without asking, unlike Refresh. It only runs when at least one
     ''' range is configured.
     ''' </summary>
-    Private Sub DeviceSearchForm_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub NetworkSetupDialog_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         If m_SnmpSettingManager.SettingList.Count = 0 Then
             Return
@@ -196,7 +196,7 @@ Public Class NetworkSetupDialog
     ''' read the current settings through the community fallback, show the dialog, then copy a new
     ''' fixed IPv4 address into the registered list.
     ''' </summary>
-    Private Sub btnSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetting.Click
+    Private Sub btnSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetting.Click
         Dim settingDialog As SettingDialogEx = Nothing
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         If Me.DeviceDataGridView.SelectedRows.Count <> 1 Then

@@ -185,7 +185,7 @@ Public Class FInitialSetting
     '========================================
     ' Form Load
     '========================================
-    Private Sub FProtectInitialSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FInitialSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         '○ Init UI
         InitFormCommonUi(Me, Me.ToolTip1)

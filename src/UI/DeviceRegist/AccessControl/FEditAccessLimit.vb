@@ -21,7 +21,7 @@ Public Class FEditAccessLimit
         End Set
     End Property
 
-    Private Sub FAdminPasswordSetting_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub FEditAccessLimit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         CCommonUI.InitFormCommonUi(Me, ToolTip1)
         CCommonUI.InitLabel( _
         New Control() { _

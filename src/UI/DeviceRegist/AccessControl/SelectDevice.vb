@@ -33,7 +33,7 @@ Public Class SelectDevice
     ''' <summary>
     ''' ロード処理
     ''' </summary>
-    Private Sub DeviceList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub SelectDevice_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         CCommonUI.InitFormCommonUi(Me, ToolTip1)
         Dim controls() As Control

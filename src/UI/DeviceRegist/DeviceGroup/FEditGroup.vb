@@ -42,7 +42,7 @@ Public Class FEditGroup
         End Set
     End Property
 
-    Private Sub FRegistGroupSetting_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub FEditGroup_Load(sender As Object, e As EventArgs) Handles Me.Load
         UIUtility.CCommonUI.InitFormCommonUi(Me, Me.ToolTip1)
         Dim arrLabel() As Control = {Me.lblGroupname}
         UIUtility.CCommonUI.InitLabel(arrLabel, New Control() {})

@@ -116,7 +116,7 @@ Namespace UI.DeviceRegist.Export
         ''' Columns must exist before updateList adds rows; updateButtonEnable runs last because it
         ''' reads the marks and the parent form.
         ''' </summary>
-        Private Sub ImportDeviceWizardPanel1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Private Sub ExportDeviceWizardPanel1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
             ' 共通画面初期化
             Utility.UIUtility.CCommonUI.InitFormCommonUi(Me, ToolTip1)

@@ -26,7 +26,7 @@ Namespace UI.DeviceRegist.Import
         Private m_SnmpSettingManager As CSnmpSettingManager
         Private m_SettingFileName As String = MyApp.AppContext.GetValueAsString("CoreDocumentFolder") + "\searchsetting.bin"
 
-        Private Sub ImportDeviceWizardPanel1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Private Sub ImportDeviceWizardPanel2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
             'デザインの設定
             CCommonUI.InitFormCommonUi(Me, ToolTip1)
             CCommonUI.InitLabel(New Control() {lblDeviceList}, Nothing)

@@ -21,7 +21,7 @@ Public Class ImportDeviceWizardPanel2
     Private m_SettingFileName As String = MainModule.MyApp.AppContext.GetValueAsString("CoreDocumentFolder") + "\searchsetting.bin"
     Private Delegate Sub updateDeviceStatusDelegate(info As Bean, isSuccess As Boolean)
 
-    Private Sub ImportDeviceWizardPanel1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ImportDeviceWizardPanel2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         CCommonUI.InitFormCommonUi(Me, Me.ToolTip1)
 
 
