@@ -18,10 +18,7 @@ Public Class AccessHistoryInitializer
 		Dim sBeanDefineFilePath As String = sSystemFolder + BEANDEFINE_FILENAME
 		Dim beansProxy As BeansProxy = ProxyLoader.CreateIntance(sBeanDefineFilePath)
 
-		Dim _accessHistoryBean As Bean = BeanFactory.CreateInstanceByBeanName(beansProxy, "AccessHistoryBean")
-
-
-		Return _accessHistoryBean
+		Return BeanFactory.CreateInstanceByBeanName(beansProxy, "AccessHistoryBean")
 	End Function
 
 	''' <summary>
@@ -33,10 +30,7 @@ Public Class AccessHistoryInitializer
 		Dim sBeanDefineFilePath As String = sSystemFolder + BEANDEFINE_FILENAME
 		Dim beansProxy As BeansProxy = ProxyLoader.CreateIntance(sBeanDefineFilePath)
 
-		Dim _accessHistoryBeans As Bean = BeanFactory.CreateInstanceByBeanName(beansProxy, "AccessHistoryListBean")
-
-
-		Return _accessHistoryBeans
+		Return BeanFactory.CreateInstanceByBeanName(beansProxy, "AccessHistoryListBean")
 	End Function
 
 End Class

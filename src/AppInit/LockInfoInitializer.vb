@@ -17,8 +17,7 @@ Public Class LockInfoInitializer
          MainModule.MyApp.ConstDefine.DOC_FOLDER
         Dim oDefineProxy As BeansProxy = _
            ProxyLoader.CreateIntance(sDefineFileName)
-        Dim result As Bean = BeanFactory.CreateInstanceByBeanName(oDefineProxy, BEAN_DEFINE_NAME)
-        Return result
+        Return BeanFactory.CreateInstanceByBeanName(oDefineProxy, BEAN_DEFINE_NAME)
     End Function
 End Class
 End Namespace

@@ -519,8 +519,7 @@ Namespace Utility
 
             ' The key used is root + "." + control Name, whatever the Tag holds.
             resourceID = sRootNamespace & "." & target.Name
-            Dim sResource As String = GetResource(resourceID)
-            Return sResource
+            Return GetResource(resourceID)
         End Function
 
         ''' --------------------------------------------------------------------------------

@@ -214,9 +214,7 @@ Namespace Utility
             End If
             ' The result is whatever SetForegroundWindow returns. Windows can refuse a foreground
             ' change, and then this returns False even though the restore was requested.
-            Dim ret As Boolean = SetForegroundWindow(hWnd)
-
-            Return ret
+            Return SetForegroundWindow(hWnd)
         End Function
 
         ''' ------------------------------------------------------------------------

@@ -475,8 +475,7 @@ Namespace plugin
                 'プラグイン指定がある場合
 
                 Dim assemblypath As String = m_Manifest.FullPath & path
-                Dim ret As pluginInterface.IPlugin = createPluginInstance(assemblypath, className)
-                Return ret
+                Return createPluginInstance(assemblypath, className)
 
             Else
                 'プラグイン指定がない場合
@@ -541,9 +540,7 @@ Namespace plugin
                 'プラグイン指定がある場合
                 classname = PluginManifest.className
                 assemblypath = m_Manifest.FullPath & PluginManifest.runtime.library.path
-                Dim ret As IPlugin = createPluginInstance(assemblypath, classname)
-
-                Return ret
+                Return createPluginInstance(assemblypath, classname)
 
             Else
                 'プラグイン指定がない場合

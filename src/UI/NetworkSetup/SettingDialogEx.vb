@@ -254,7 +254,7 @@ Public Class SettingDialogEx
                 m_ModifyNetwork = False
                 ' Assumes a settings panel is shown in Panel2. Any exception here is swallowed by
                 ' the Catch.
-                Dim p As Control = CType(SplitContainer1.Panel2.Controls(0), Control)
+                Dim p As Control = SplitContainer1.Panel2.Controls(0)
                 Dim q As SettingDialogExPanelInterface = CType(p, SettingDialogExPanelInterface)
                 CMessageBox.ShowError(getErrorMessage())
                 m_NextFocusControl = q.GetControl(m_LastSettingItem)
@@ -493,7 +493,7 @@ Public Class SettingDialogEx
     ''' </summary>
     Private Function checkData() As Boolean
         If m_LastNodeIndex >= 0 Then
-            Dim p As Control = CType(SplitContainer1.Panel2.Controls(0), Control)
+            Dim p As Control = SplitContainer1.Panel2.Controls(0)
             Dim q As SettingDialogExPanelInterface = CType(p, SettingDialogExPanelInterface)
             ' UpdateData both copies the panel values into the bean and reports whether they are
             ' valid.

@@ -31,8 +31,7 @@ Namespace plugin.loader
 		''' プラグインのマニフェストフォルダー取得
 		''' </summary>
 		Private Shared Function getPluginFoder() As String
-			Dim sPluginFolder As String = Application.StartupPath & "\plugins"
-			Return sPluginFolder
+			Return Application.StartupPath & "\plugins"
 		End Function
 
 

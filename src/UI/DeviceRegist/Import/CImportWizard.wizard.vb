@@ -100,8 +100,7 @@ Namespace UI.DeviceRegist.Import
             If fd.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Return ""
 
             '' success. return file name.
-            Dim fileName As String = fd.FileName
-            Return fileName
+            Return fd.FileName
         End Function
 
         ''' <summary>
