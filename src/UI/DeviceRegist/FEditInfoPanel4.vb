@@ -70,7 +70,7 @@ Public Class FEditInfoPanel4
         End If
 
         Dim newValue As String
-        Dim dummyInteger As Integer
+        Dim portNumber As Integer
 
         'TCP Socket - TCP Socket Port
         newValue = txtTcpSocketPort.Text
@@ -81,12 +81,12 @@ Public Class FEditInfoPanel4
             m_ErrorControl = txtTcpSocketPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR_REQUIRED, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
-        ElseIf Not (Integer.TryParse(newValue, dummyInteger)) Then
+        ElseIf Not (Integer.TryParse(newValue, portNumber)) Then
             txtTcpSocketPort.Focus()
             m_ErrorControl = txtTcpSocketPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
-        ElseIf (dummyInteger < 1 OrElse dummyInteger > 65535) Then
+        ElseIf (portNumber < 1 OrElse portNumber > 65535) Then
             txtTcpSocketPort.Focus()
             MessageBox.Show(My.Resources.COMMON_INPUTERROR, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             m_ErrorControl = txtTcpSocketPort
@@ -100,12 +100,12 @@ Public Class FEditInfoPanel4
             m_ErrorControl = txtTcpSocketSslPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR_REQUIRED, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
-        ElseIf Not (Integer.TryParse(newValue, dummyInteger)) Then
+        ElseIf Not (Integer.TryParse(newValue, portNumber)) Then
             txtTcpSocketSslPort.Focus()
             m_ErrorControl = txtTcpSocketSslPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
-        ElseIf (dummyInteger < 1 OrElse dummyInteger > 65535) Then
+        ElseIf (portNumber < 1 OrElse portNumber > 65535) Then
             txtTcpSocketSslPort.Focus()
             m_ErrorControl = txtTcpSocketSslPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -85,7 +85,7 @@ Public Class FEditInfoPanel5
         End If
 
         Dim newValue As String
-        Dim dummyInteger As Integer
+        Dim portNumber As Integer
         Dim snmpBean As DRADEVIO.bt.psda.Core.DataContainer.BeanDefine.Bean
 
         ' The port is required and must parse to a whole number from 1 to 65535.
@@ -95,12 +95,12 @@ Public Class FEditInfoPanel5
             m_ErrorControl = txtPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR_REQUIRED, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
-        ElseIf Not (Integer.TryParse(newValue, dummyInteger)) Then
+        ElseIf Not (Integer.TryParse(newValue, portNumber)) Then
             txtPort.Focus()
             m_ErrorControl = txtPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
-        ElseIf (dummyInteger < 1 OrElse dummyInteger > 65535) Then
+        ElseIf (portNumber < 1 OrElse portNumber > 65535) Then
             txtPort.Focus()
             m_ErrorControl = txtPort
             MessageBox.Show(My.Resources.COMMON_INPUTERROR, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
