@@ -171,82 +171,82 @@ Public Class LauncherView
             For Each tempbean As Bean In beanlist
                 Try
 
-                ' Reset per device so a previous device's answer is never reused when this one has
-                ' no SNMP settings.
-                device = Nothing
-                If Me.OnlineCheckBackgroundWorker.CancellationPending Then
-                    e.Cancel = True
-                    Return
-                End If
-                ' Local-file devices are never queried, and their row status is never changed
-                ' here.
-                If tempbean.GetValueAsBoolean("IsLocalFileManagement") Then
-                    Continue For
-                End If
-                Dim snmpBean As Bean = tempbean.GetValueAsBean("SNMP")
-
-                If snmpBean IsNot Nothing Then
-                    onlineCheck.Port = snmpBean.GetValueAsInteger("SnmpUdpPort")
-                    onlineCheck.CommunityName = snmpBean.GetValueAsString("SnmpReadCommunityName")
-                    onlineCheck.ContextName = snmpBean.GetValueAsString("SnmpV3ContextName")
-                    onlineCheck.UserName = snmpBean.GetValueAsString("SnmpV3DiscoveryUserName")
-                    Dim hostName As String = Convert.ToString(tempbean.GetValue("HostAddress"))
-                    device = onlineCheck.GetSnmpDevice(hostName, False)
-                End If
-
-                Dim key As String = tempbean.GetValueAsString("Key")
-
-                If device IsNot Nothing Then
-                    ' The support table is updated before the Visible check, so it stays current
-                    ' while the window is hidden.
-                    m_SupportFunctionList(key) = device.SupportFunction
-                Else
-                    If m_SupportFunctionList.Contains(key) Then
-                        m_SupportFunctionList.Remove(key)
+                    ' Reset per device so a previous device's answer is never reused when this one has
+                    ' no SNMP settings.
+                    device = Nothing
+                    If Me.OnlineCheckBackgroundWorker.CancellationPending Then
+                        e.Cancel = True
+                        Return
                     End If
-                End If
+                    ' Local-file devices are never queried, and their row status is never changed
+                    ' here.
+                    If tempbean.GetValueAsBoolean("IsLocalFileManagement") Then
+                        Continue For
+                    End If
+                    Dim snmpBean As Bean = tempbean.GetValueAsBean("SNMP")
 
-                ' While hidden, the online list and the rows are left as they are.
-                If Me.Visible = False Then
-                    Continue For
-                End If
-
-                Dim isDeviceOnline As Boolean = isOnline(tempbean, device)
-
-                ' Changes go to a copy. The stored device bean is changed only in
-                ' updateDeviceStatus.
-                Dim updateBean As Bean = tempbean.Copy
-                If isOnline(tempbean, device) Then
-                    ' isOnline returned True, so device is not Nothing here.
-                    updateBean.SetValue("sysObjectID", device.SysOID)
-
-                    Dim openApi As Bean = updateBean.GetValueAsBean("OpenAPI")
-                    If openApi IsNot Nothing AndAlso device IsNot Nothing Then
-                        openApi.SetValue("OpenApiUri", device.OpenApiUri)
-                        openApi.SetValue("OpenApiSslUri", device.OpenApiSslUri)
+                    If snmpBean IsNot Nothing Then
+                        onlineCheck.Port = snmpBean.GetValueAsInteger("SnmpUdpPort")
+                        onlineCheck.CommunityName = snmpBean.GetValueAsString("SnmpReadCommunityName")
+                        onlineCheck.ContextName = snmpBean.GetValueAsString("SnmpV3ContextName")
+                        onlineCheck.UserName = snmpBean.GetValueAsString("SnmpV3DiscoveryUserName")
+                        Dim hostName As String = Convert.ToString(tempbean.GetValue("HostAddress"))
+                        device = onlineCheck.GetSnmpDevice(hostName, False)
                     End If
 
-                    Call CGetOpenApiVersion.GetOpenApiVersion(updateBean)
+                    Dim key As String = tempbean.GetValueAsString("Key")
 
-                    SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
-                    If Not Me.m_OnlineDeviceKeyList.Contains(key) Then
-                        Me.m_OnlineDeviceKeyList.Add(key)
+                    If device IsNot Nothing Then
+                        ' The support table is updated before the Visible check, so it stays current
+                        ' while the window is hidden.
+                        m_SupportFunctionList(key) = device.SupportFunction
+                    Else
+                        If m_SupportFunctionList.Contains(key) Then
+                            m_SupportFunctionList.Remove(key)
+                        End If
                     End If
-                    End SyncLock
 
-                Else
-
-                    SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
-                    If Me.m_OnlineDeviceKeyList.Contains(key) Then
-                        Me.m_OnlineDeviceKeyList.Remove(key)
+                    ' While hidden, the online list and the rows are left as they are.
+                    If Me.Visible = False Then
+                        Continue For
                     End If
-                    End SyncLock
-                End If
 
-                ' Invoke blocks until the UI thread has handled the row. An exception for one
-                ' device is traced and the loop goes on with the next device. The pass then counts as not cancelled, so
-                ' RunWorkerCompleted re-arms the timer.
-                Me.Invoke(New updateDeviceStatusDelegate(AddressOf updateDeviceStatus), key, isDeviceOnline, updateBean)
+                    Dim isDeviceOnline As Boolean = isOnline(tempbean, device)
+
+                    ' Changes go to a copy. The stored device bean is changed only in
+                    ' updateDeviceStatus.
+                    Dim updateBean As Bean = tempbean.Copy
+                    If isOnline(tempbean, device) Then
+                        ' isOnline returned True, so device is not Nothing here.
+                        updateBean.SetValue("sysObjectID", device.SysOID)
+
+                        Dim openApi As Bean = updateBean.GetValueAsBean("OpenAPI")
+                        If openApi IsNot Nothing AndAlso device IsNot Nothing Then
+                            openApi.SetValue("OpenApiUri", device.OpenApiUri)
+                            openApi.SetValue("OpenApiSslUri", device.OpenApiSslUri)
+                        End If
+
+                        Call CGetOpenApiVersion.GetOpenApiVersion(updateBean)
+
+                        SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
+                            If Not Me.m_OnlineDeviceKeyList.Contains(key) Then
+                                Me.m_OnlineDeviceKeyList.Add(key)
+                            End If
+                        End SyncLock
+
+                    Else
+
+                        SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
+                            If Me.m_OnlineDeviceKeyList.Contains(key) Then
+                                Me.m_OnlineDeviceKeyList.Remove(key)
+                            End If
+                        End SyncLock
+                    End If
+
+                    ' Invoke blocks until the UI thread has handled the row. An exception for one
+                    ' device is traced and the loop goes on with the next device; a pass that an
+                    ' exception ends counts as not cancelled, so RunWorkerCompleted re-arms the timer.
+                    Me.Invoke(New updateDeviceStatusDelegate(AddressOf updateDeviceStatus), key, isDeviceOnline, updateBean)
 
                 Catch devExp As Exception
                     System.Diagnostics.Trace.WriteLine(devExp.ToString())
@@ -520,8 +520,8 @@ Public Class LauncherView
             key = deviceBean.GetValueAsString("Key")
             If local = False Then
                 SyncLock Me.m_OnlineDeviceKeyList.SyncRoot
-                cellvalues(0) = getDeviceStatusIcon(Me.m_OnlineDeviceKeyList.Contains(key), deviceBean)
-                cellvalues(1) = getDeviceStatusMessage(Me.m_OnlineDeviceKeyList.Contains(key), deviceBean)
+                    cellvalues(0) = getDeviceStatusIcon(Me.m_OnlineDeviceKeyList.Contains(key), deviceBean)
+                    cellvalues(1) = getDeviceStatusMessage(Me.m_OnlineDeviceKeyList.Contains(key), deviceBean)
                 End SyncLock
             Else
                 cellvalues(0) = DeviceStatusImageList.Images(5)

@@ -1053,22 +1053,22 @@ Partial Public Class MDIMainForm
         End If
 
         Using accessControlFileList As New DeviceRegist.AccessControl.AccessControlFileList
-        Dim dlgRes As DialogResult = accessControlFileList.SetAccessLimitFile(file)
-        ' No means the file could not be read, and Cancel means it held no device entries. Neither
-        ' case opens the list.
-        If dlgRes = System.Windows.Forms.DialogResult.No Then
-            MessageBox.Show(My.Resources.MESSAGE_WARNING_READFILEFAILS, _
-                            Application.ProductName, _
-                            MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Return
-        ElseIf dlgRes = System.Windows.Forms.DialogResult.Cancel Then
-            '読み込んだファイルに機器情報が一つもなかった場合
-            Return
-        End If
+            Dim dlgRes As DialogResult = accessControlFileList.SetAccessLimitFile(file)
+            ' No means the file could not be read, and Cancel means it held no device entries. Neither
+            ' case opens the list.
+            If dlgRes = System.Windows.Forms.DialogResult.No Then
+                MessageBox.Show(My.Resources.MESSAGE_WARNING_READFILEFAILS, _
+                                Application.ProductName, _
+                                MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Return
+            ElseIf dlgRes = System.Windows.Forms.DialogResult.Cancel Then
+                '読み込んだファイルに機器情報が一つもなかった場合
+                Return
+            End If
 
-        If accessControlFileList.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
-            Return
-        End If
+            If accessControlFileList.ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then
+                Return
+            End If
         End Using
     End Sub
 

@@ -15,22 +15,22 @@ Namespace Utility.ComControl
         Public Shared Function UpdateHostAddress(ByVal target As Bean, ByVal address As String) As Boolean
             Using ping As Ping = New System.Net.NetworkInformation.Ping
 
-            ' Null, empty or whitespace-only addresses are rejected without sending a ping.
-            If address IsNot Nothing AndAlso Not "".Equals(address.Trim) Then
-                Try
-                    Dim reply As PingReply
+                ' Null, empty or whitespace-only addresses are rejected without sending a ping.
+                If address IsNot Nothing AndAlso Not "".Equals(address.Trim) Then
+                    Try
+                        Dim reply As PingReply
 
-                    ' Exceptions from Send, such as an unresolvable host name, land in the Catch
-                    ' and count as failure.
-                    reply = ping.Send(address, PINGER_TIMEOUT)
-                    If reply.Status = IPStatus.Success Then
-                        target.SetValue("HostAddress", address)
-                        Return True
-                    End If
-                Catch ex As Exception
-                    Return False
-                End Try
-            End If
+                        ' Exceptions from Send, such as an unresolvable host name, land in the Catch
+                        ' and count as failure.
+                        reply = ping.Send(address, PINGER_TIMEOUT)
+                        If reply.Status = IPStatus.Success Then
+                            target.SetValue("HostAddress", address)
+                            Return True
+                        End If
+                    Catch ex As Exception
+                        Return False
+                    End Try
+                End If
             End Using
 
             Return False
@@ -43,19 +43,19 @@ Namespace Utility.ComControl
         Public Shared Function UpdateHostAddress(ByRef outAddress As String, ByVal address As String) As Boolean
             Using ping As Ping = New System.Net.NetworkInformation.Ping
 
-            If address IsNot Nothing AndAlso Not "".Equals(address.Trim) Then
-                Try
-                    Dim reply As PingReply
+                If address IsNot Nothing AndAlso Not "".Equals(address.Trim) Then
+                    Try
+                        Dim reply As PingReply
 
-                    reply = ping.Send(address, PINGER_TIMEOUT)
-                    If reply.Status = IPStatus.Success Then
-                        outAddress = address
-                        Return True
-                    End If
-                Catch ex As Exception
-                    Return False
-                End Try
-            End If
+                        reply = ping.Send(address, PINGER_TIMEOUT)
+                        If reply.Status = IPStatus.Success Then
+                            outAddress = address
+                            Return True
+                        End If
+                    Catch ex As Exception
+                        Return False
+                    End Try
+                End If
             End Using
 
             Return False

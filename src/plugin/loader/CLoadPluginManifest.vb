@@ -62,24 +62,24 @@ Namespace plugin.loader
 			sUpdater.Update(xml)
 
 			If Not xml.ExtensionList Is Nothing Then
-			For Each ext As proxyclass.CExtension In xml.ExtensionList
-				ext.ParentPlugin = xml
-				If Not ext.action Is Nothing Then
-					For Each act As proxyclass.CAction In ext.action
-						' Each action records the point of its own extension.
-						act.ExtensionPoint = ext.point
-					Next
-				End If
+				For Each ext As proxyclass.CExtension In xml.ExtensionList
+					ext.ParentPlugin = xml
+					If Not ext.action Is Nothing Then
+						For Each act As proxyclass.CAction In ext.action
+							' Each action records the point of its own extension.
+							act.ExtensionPoint = ext.point
+						Next
+					End If
 
-				If Not ext.panel Is Nothing Then
-					For Each pnl As proxyclass.CPanel In ext.panel
-						' Plain concatenation, so helpfilepath must start with a separator, for
-						' example C:\app\plugins\p1 & \help.chm.
-						pnl.helpfileFullpath = xml.FullPath & pnl.helpfilepath
-					Next
-				End If
+					If Not ext.panel Is Nothing Then
+						For Each pnl As proxyclass.CPanel In ext.panel
+							' Plain concatenation, so helpfilepath must start with a separator, for
+							' example C:\app\plugins\p1 & \help.chm.
+							pnl.helpfileFullpath = xml.FullPath & pnl.helpfilepath
+						Next
+					End If
 
-			Next
+				Next
 			End If
 
 			Return xml
