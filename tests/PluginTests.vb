@@ -184,7 +184,10 @@ Public Class PluginTests
         End Using
         Assert.Equal({"127.0.0.2", "127.0.0.3"}, MainModule.MyApp.DeviceList.Select(Function(d) d.GetValueAsString("HostAddress")))
         Assert.Equal(2, MainModule.MyApp.DeviceList.Select(Function(d) d.GetValueAsString("Key")).Distinct().Count())
-        Assert.Equal("Earlier 127.0.0.3", SamplePluginRecord(Of List(Of Bean))("RegisteredFromImport").Last().GetValueAsString("RegistrationName"))
+        ' The plugin is told the keys the devices are saved under.
+        Dim told As Bean = SamplePluginRecord(Of List(Of Bean))("RegisteredFromImport").Last()
+        Assert.Equal("Earlier 127.0.0.3", told.GetValueAsString("RegistrationName"))
+        Assert.Equal(MainModule.MyApp.DeviceList.Last().GetValueAsString("Key"), told.GetValueAsString("Key"))
     End Sub
 
     <Fact>
@@ -291,6 +294,16 @@ Public Class PluginTests
         Finally
             Thread.CurrentThread.CurrentUICulture = culture
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnAdvancedExtensionWithoutACategoryIsLeftOutAndTheOthersLoad()
+        Dim loose As New CAction With {.id = "loose"}
+        Dim manifests As New List(Of CPluginManifest)(MainModule.MyApp.ManifestList)
+        manifests.Insert(0, New CPluginManifest With {.id = "p", .ExtensionList = {New CExtension With {.point = "advancedaction", .action = {loose}}}})
+        Dim manager As New CActionManifestManager(manifests)
+        Assert.Equal({loose}, manager.NotTargetActionManifestList)
+        Assert.NotEmpty(manager.OtherAdvancedActionCategoryList)
     End Sub
 
     <Fact>

@@ -180,8 +180,8 @@ Public Class CActionManifestManager
                             If Me.m_OtherAdvancedActionCategoryList.Contains(ext.category.id) = False Then
                                 ' Categories keep first-seen order without duplicates. The label
                                 ' table keeps the label of the last extension with that category.
-                                ' An advancedaction extension with actions must carry a category,
-                                ' since ext.category is used without a check.
+                                ' getActionType leaves an advancedaction extension without a
+                                ' category out, so ext.category is set here.
                                 Me.m_OtherAdvancedActionCategoryList.Add(ext.category.id)
                             End If
 
@@ -371,7 +371,7 @@ Public Class CActionManifestManager
             ' externalaction なら デバイス・マネージャーからの呼び出し処理
             Return ActionTypeEnum.BASIC_EXTERNAL
             ''2012/02/07　コピー機能追加に伴い修正
-        ElseIf ADVANCE_ACTION.Equals(exPoint) Then
+        ElseIf ADVANCE_ACTION.Equals(exPoint) AndAlso [extension].category IsNot Nothing Then
             ' advancedaction でカテゴリが"bulkfunction"なら 一括実行の機能
             If BULKFUNCTION_CATEGORY.Equals(category) Then
                 Return ActionTypeEnum.ADVANCED_BULK
