@@ -126,7 +126,9 @@ Public Class OptionsTests
                                                     f.btnOK.PerformClick()
                                                 End Sub) _
                 .Then(Of GeneralOptionDialog)(Sub(f)
-                                                  Page(Of GeneralOptionDialogPanel1)(f, 0).ShowOnlyTaskTrayCheckBox.Checked = True
+                                                  Dim general = Page(Of GeneralOptionDialogPanel1)(f, 0)
+                                                  general.ShowOnlyTaskTrayCheckBox.Checked = True
+                                                  general.UpdateDeviceListCheckBox.Checked = False
                                                   Page(Of GeneralOptionDialogPanel3)(f, 2)
                                                   f.btnCancel.PerformClick()
                                               End Sub)
@@ -139,6 +141,8 @@ Public Class OptionsTests
         Assert.Equal(columns.Split(";"c)(1), MainModule.MyApp.AppContext.GetValueAsString("DeviceViewColNameList"))
         MainModule.MyApp.InitMyApplication()
         Assert.False(MainModule.MyApp.AppContext.GetValueAsBoolean("MinimizeToTaskTray"))
+        ' The online check, written to the registry on the page switch, is put back too.
+        Assert.Equal("True", CStr(New CRegistry("onlinecheck").GetValue("docheck")))
     End Sub
 
     <Fact>

@@ -15,6 +15,12 @@ Public Class GeneralOptionDialog
     ''' </summary>
     Private m_AppContextOriginal As DRADEVIO.bt.psda.Core.DataContainer.BeanDefine.Bean
 
+    ''' <summary>
+    ''' The online-check registry values at load. The general page writes them on every page switch
+    ''' too, so Cancel writes these back.
+    ''' </summary>
+    Private m_OnlineCheckOriginal As New Dictionary(Of String, Object)
+
     ''' <summary>各画面のヘルプキーワードリスト</summary>
     ''' <remarks></remarks>
     Private m_HelpKeywordList As System.Collections.Specialized.StringCollection
@@ -32,6 +38,10 @@ Public Class GeneralOptionDialog
         ' 初期データ保存
         m_AppContext = MyApp.AppContext
         m_AppContextOriginal = m_AppContext.Copy()
+        Dim onlineCheck As New Utility.CRegistry("onlinecheck")
+        For Each name As String In {"docheck", "interval"}
+            m_OnlineCheckOriginal(name) = onlineCheck.GetValue(name)
+        Next
 
         ' 各ページ初期化
         ' 一般タブ
@@ -132,6 +142,10 @@ Public Class GeneralOptionDialog
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         MyApp.ReloadAutoProtectSetting()
         MyApp.SaveAppContext(m_AppContextOriginal)
+        Dim onlineCheck As New Utility.CRegistry("onlinecheck")
+        For Each name As String In m_OnlineCheckOriginal.Keys
+            onlineCheck.SetValue(name, m_OnlineCheckOriginal(name))
+        Next
     End Sub
 
 
