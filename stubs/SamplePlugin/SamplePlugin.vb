@@ -12,7 +12,7 @@ Imports DRADEVIO.bt.psda.Core.PluginAppInterface.pluginInterface
 Public Class CSamplePlugin
     Implements IPlugin, IDisposable
 
-    ''' <summary>Keys the host reported as deleted, and the devices it registered from the import hook.</summary>
+    ''' <summary>Keys the host reported as deleted, and copies of the devices it registered from the import hook.</summary>
     Public Shared ReadOnly DeletedKeys As New StringCollection
     Public Shared ReadOnly RegisteredFromImport As New List(Of Bean)
 
@@ -94,7 +94,7 @@ Public Class CSampleHooks
     End Function
 
     Public Sub NotifyRegisteredDevice(ByVal registeredDeviceList As List(Of Bean)) Implements IDeviceImportHook.NotifyRegisteredDevice
-        CSamplePlugin.RegisteredFromImport.AddRange(registeredDeviceList)
+        CSamplePlugin.RegisteredFromImport.AddRange(registeredDeviceList.ConvertAll(Function(d) d.Copy()))
     End Sub
 End Class
 

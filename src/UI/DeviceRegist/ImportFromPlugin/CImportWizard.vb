@@ -54,7 +54,6 @@ Namespace UI.DeviceRegist.ImportFromPlugin
 
             Dim importedDeviceList As List(Of Bean) = wizard.ImportedDeviceList
             wizard.Dispose()
-            importHook.NotifyRegisteredDevice(importedDeviceList)
 
             'updata list
             Dim DeviceList As List(Of Bean) = MyApp.DeviceList
@@ -62,11 +61,11 @@ Namespace UI.DeviceRegist.ImportFromPlugin
             For Each deviceInfo As Bean In importedDeviceList
                 Dim newDevice As Bean = MyApp.GetNewDevice()
                 ' Each imported device takes the Key of a freshly made device.
-                ' NotifyRegisteredDevice above runs first, so the plugin sees the keys as they
-                ' came from the wizard.
                 deviceInfo.SetValue("Key", newDevice.GetValueAsString("Key"))
                 DeviceList.Add(deviceInfo)
             Next
+            ' The plugin is told after the keys are set, so it records the keys that are saved.
+            importHook.NotifyRegisteredDevice(importedDeviceList)
 
             ' Saved once, after every device has been added.
             MyApp.SaveDeviceList()
