@@ -75,6 +75,10 @@ Public Class AccessLimitTests
                                                     f.btnNew_AcsD.PerformClick()
                                                     Assert.Equal("Lobby", f.DeviceDataGridView.Rows(1).Cells(0).Value)
                                                     f.btnSaveAs_AcsD.PerformClick()
+                                                    ' A change after the save asks again on close.
+                                                    f.DeviceDataGridView.ClearSelection()
+                                                    f.DeviceDataGridView.Rows(1).Selected = True
+                                                    f.btnRemove_Acs.PerformClick()
                                                     f.btnClose_Acs.PerformClick()
                                                 End Sub) _
                 .Then(Of FHostAddressSetting)(Sub(f) Fill(f, "txtHostAddress", "127.0.0.3")) _
@@ -86,7 +90,7 @@ Public Class AccessLimitTests
                 .ThenFile(file) _
                 .Then(Of FInputCryptoKeyWithConfirm)(Sub(f) Fill(f, "txtPassword", "f", "txtPasswordConfirm", "f", "txtEditPassword", "e", "txtEditPasswordConfirm", "e"))
             RunMain(driver, Sub(main) main.AccessLimitCreateMenu.PerformClick())
-            Assert.Equal({Res.COMMON_INPUTERROR_SELECTACCESSLIMIT, Res.MESSAGE_CONFIRM_CLOSEWITHOUTSAVE, Res.COMMON_INPUTERROR_PASSWORD_NOTSAME, Res.MESSAGE_SAVEACCESSLIMITFILE}, driver.Messages)
+            Assert.Equal({Res.COMMON_INPUTERROR_SELECTACCESSLIMIT, Res.MESSAGE_CONFIRM_CLOSEWITHOUTSAVE, Res.COMMON_INPUTERROR_PASSWORD_NOTSAME, Res.MESSAGE_SAVEACCESSLIMITFILE, Res.MESSAGE_CONFIRM_DELETESELECTEDDATA, Res.MESSAGE_CONFIRM_CLOSEWITHOUTSAVE}, driver.Messages)
         End Using
         Dim saved As List(Of Bean) = New CDeviceListManager(MainModule.MyApp.AppContext, MainModule.MyApp.ManifestList).LoadFromWithCrypto(file, "f")
         Assert.Equal({"Front desk", "Lobby"}, saved.Select(Function(b) b.GetValueAsString("RegistrationName")))

@@ -150,6 +150,8 @@ Public Class AccessControlFileList
         ' hold one value per target. A VB upper bound of Count gives Count+1 slots, so 3 targets
         ' make a 4-element array.
         Dim values(m_AccessLimitTargetList.Count) As Object
+        ' Every change to the list redraws it here, so a change after a save asks again on close.
+        m_IsSaved = False
 
         DeviceDataGridView.SuspendLayout()
         Me.DeviceDataGridView.Rows.Clear()
