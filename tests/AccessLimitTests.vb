@@ -69,8 +69,12 @@ Public Class AccessLimitTests
                                            End Sub) _
                 .Then(Of AccessControlFileList)(Sub(f)
                                                     Assert.Equal({Res.ACCESSLIMIT_NOTALLOW, Res.ACCESSLIMIT_ALLOW}, f.DeviceDataGridView.Rows(0).Cells.Cast(Of DataGridViewCell)().Skip(1).Select(Function(c) c.Value))
+                                                    ' No keeps the list open.
+                                                    Dim closing As Boolean = False
+                                                    AddHandler f.FormClosing, Sub() closing = True
                                                     driver.Answer = DialogResult.No
                                                     f.btnClose_Acs.PerformClick()
+                                                    Assert.False(closing)
                                                     driver.Answer = DialogResult.Yes
                                                     f.btnNew_AcsD.PerformClick()
                                                     Assert.Equal("Lobby", f.DeviceDataGridView.Rows(1).Cells(0).Value)

@@ -67,6 +67,8 @@ Public Class AccessControlFileList
 
     Private Sub AccessControlFileList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         UIUtility.CCommonUI.InitFormCommonUi(Me, ToolTip1)
+        ' Mono closes a modal form as soon as a button sets its DialogResult, before No can keep it.
+        btnClose_Acs.DialogResult = DialogResult.None
 
         'ラベルのWordWrap設定と縦位置調整
         UIUtility.CCommonUI.InitLabel(New control() {lblTopDiscription_Acs})
@@ -686,8 +688,7 @@ Public Class AccessControlFileList
         'ファイルを閉じる
         Dim ret As DialogResult = MessageBox.Show(My.Resources.MESSAGE_CONFIRM_CLOSEWITHOUTSAVE, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If ret = Windows.Forms.DialogResult.No Then
-            ' btnClose_Acs has DialogResult OK set in the designer. Resetting it to None keeps the
-            ' form open.
+            ' Load clears btnClose_Acs's DialogResult, so None here keeps the form open.
             Me.DialogResult = DialogResult.None
             Return
         Else
